@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Private WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GroupTest As System.Windows.Forms.GroupBox
+    Friend WithEvents Ptest As System.Windows.Forms.PictureBox
+    Friend WithEvents pTest題號互換box1 As System.Windows.Forms.TextBox
+    Friend WithEvents pTestGet As System.Windows.Forms.Button
+    Friend WithEvents pTest題號互換 As System.Windows.Forms.Button
+    Friend WithEvents Ptest選項互換box1 As System.Windows.Forms.TextBox
+    Friend WithEvents Ptest選項互換 As System.Windows.Forms.Button
+    Friend WithEvents PtestFile載入 As System.Windows.Forms.Button
+    Friend WithEvents PtestFile儲存 As System.Windows.Forms.Button
+    Friend WithEvents Ptest選項互換box2 As System.Windows.Forms.TextBox
+    Friend WithEvents pTest題號互換box2 As System.Windows.Forms.TextBox
+    Friend WithEvents PtestLabel As System.Windows.Forms.Label
+    Friend WithEvents pTestLabela As System.Windows.Forms.Label
+    Friend WithEvents SuSaveFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents SuOpenFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents PtestFile影像 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Aleft As System.Windows.Forms.Button
+    Friend WithEvents Aright As System.Windows.Forms.Button
+    Friend WithEvents Adown As System.Windows.Forms.Button
+    Friend WithEvents Aup As System.Windows.Forms.Button
+    Friend WithEvents SmallFig As System.Windows.Forms.GroupBox
+    Friend WithEvents Sratio As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Spattern As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Svertice As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Stheda As System.Windows.Forms.NumericUpDown
+    Friend WithEvents sLabel As System.Windows.Forms.Label
+    Friend WithEvents Splane As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SmallFigF As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents SplaneF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SthedaF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SratioF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SpatternF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SverticeF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PtestFile填滿 As System.Windows.Forms.CheckBox
+    Friend WithEvents PtestFile一摺 As System.Windows.Forms.Button
+    Friend WithEvents SGRID As System.Windows.Forms.NumericUpDown
+    Friend WithEvents SGRIDF As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PtestFile二摺 As System.Windows.Forms.Button
+    Friend WithEvents PtestFilePattern As System.Windows.Forms.Button
+    Friend WithEvents VTest選項 As System.Windows.Forms.VScrollBar
+    Friend WithEvents VTest題號 As System.Windows.Forms.VScrollBar
+    Friend WithEvents Vptest框大小 As System.Windows.Forms.VScrollBar
+    Friend WithEvents Vptest圖大小 As System.Windows.Forms.VScrollBar
+    Friend WithEvents PtestFile刪題 As System.Windows.Forms.Button
+    Friend WithEvents PtestFile增題 As System.Windows.Forms.Button
+    Friend WithEvents Lscale As System.Windows.Forms.Label
+End Class

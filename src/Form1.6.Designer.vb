@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContainerSu As System.Windows.Forms.GroupBox
+    Friend WithEvents GB視角調整 As System.Windows.Forms.GroupBox
+    Friend WithEvents 初始設定3 As System.Windows.Forms.Button
+    Friend WithEvents 初始設定2 As System.Windows.Forms.Button
+    Friend WithEvents Zminus As System.Windows.Forms.Button
+    Friend WithEvents Zplus As System.Windows.Forms.Button
+    Friend WithEvents Yminus As System.Windows.Forms.Button
+    Friend WithEvents YPlus As System.Windows.Forms.Button
+    Friend WithEvents Xminus As System.Windows.Forms.Button
+    Friend WithEvents Xplus As System.Windows.Forms.Button
+    Friend WithEvents 初始設定1 As System.Windows.Forms.Button
+    Friend WithEvents 初始設定0 As System.Windows.Forms.Button
+    Friend WithEvents GBFunction As System.Windows.Forms.GroupBox
+    Friend WithEvents LBFunction As System.Windows.Forms.ListBox
+    Friend WithEvents GBAxisRotation As System.Windows.Forms.GroupBox
+    Friend WithEvents GBAxisEdge As System.Windows.Forms.GroupBox
+    Friend WithEvents Redge7 As System.Windows.Forms.Button
+    Friend WithEvents Redge5 As System.Windows.Forms.Button
+    Friend WithEvents Redge3 As System.Windows.Forms.Button
+    Friend WithEvents Redge1 As System.Windows.Forms.Button
+    Friend WithEvents Redge6 As System.Windows.Forms.Button
+    Friend WithEvents Redge4 As System.Windows.Forms.Button
+    Friend WithEvents Redge2 As System.Windows.Forms.Button
+    Friend WithEvents Redge0 As System.Windows.Forms.Button
+    Friend WithEvents Redge11 As System.Windows.Forms.Button
+    Friend WithEvents Redge9 As System.Windows.Forms.Button
+    Friend WithEvents Redge10 As System.Windows.Forms.Button
+    Friend WithEvents Redge8 As System.Windows.Forms.Button
+    Friend WithEvents GBOneStep As System.Windows.Forms.GroupBox
+    Friend WithEvents OneStepOneMotif As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation14 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation13 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation12 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation11 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation10 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation09 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation08 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation07 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation06 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation05 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation04 As System.Windows.Forms.Button
+    Friend WithEvents OneStepLattice As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation15 As System.Windows.Forms.Button
+    Friend WithEvents OneStepInverse3 As System.Windows.Forms.Button
+    Friend WithEvents OneStepInverse2 As System.Windows.Forms.Button
+    Friend WithEvents OneStepInverse1 As System.Windows.Forms.Button
+    Friend WithEvents OneStepInverse0 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation78 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation38 As System.Windows.Forms.Button
+End Class

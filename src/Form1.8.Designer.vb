@@ -1,0 +1,49 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OneStepSRotation51 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation50 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation49 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation48 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation47 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation46 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation45 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation44 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation43 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation42 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation41 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation40 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation39 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation74 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation73 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation72 As System.Windows.Forms.Button
+    Friend WithEvents OneStepSRotation71 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror29 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror24 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror23 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror22 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror21 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror08 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror07 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror06 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror18 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror17 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror16 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror15 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror14 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror13 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror12 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror11 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror10 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror04 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror03 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror02 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror01 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror05 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror28 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror27 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror26 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror20 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror00 As System.Windows.Forms.Button
+    Friend WithEvents OneStepMirror25 As System.Windows.Forms.Button
+End Class
