@@ -155,7 +155,7 @@ Partial Public Class Form1
         Dim strFont As New Font(fontFamily, size, FontStyle.Regular, GraphicsUnit.Pixel)
         myBuffer.Graphics.DrawString(Trim(ss), strFont, BrushString, x * PlotScale, -y * PlotScale)
     End Sub
-    Public Sub PlotStringScale(ByVal ss As String, ByVal size As Integer, ByVal x As Single, ByVal y As Single, ByVal Scale As Single)
+    Public Sub PlotStringScale(ByVal ss As String, ByVal size As Integer, ByVal x As Single, ByVal y As Single, Optional ByVal Scale As Single = 1)
         Dim strFont As New Font(fontFamily, size, FontStyle.Regular, GraphicsUnit.Pixel)
         myBuffer.Graphics.DrawString(Trim(ss), strFont, BrushString, x * Scale, y * Scale)
     End Sub
@@ -328,7 +328,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Only scaled, so the origin is the buffer's top-left corner and +y points down.
     ''' </summary>
-    Private Sub PlotLineScale(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, ByVal Scale As Single)
+    Private Sub PlotLineScale(ByVal x1 As Single, ByVal y1 As Single, ByVal x2 As Single, ByVal y2 As Single, Optional ByVal Scale As Single = 1)
         myBuffer.Graphics.DrawLine(penSet, x1 * Scale, y1 * Scale, x2 * Scale, y2 * Scale)
     End Sub
     ''' <summary>

@@ -206,15 +206,15 @@ Partial Public Class Form1
         ' other, so at most one add runs per click.
         Select Case SymOpIDs(NoOfSymOp).ID
             ' No position test here: any click inside the outline runs both 1 --> 2 and 1I --> 2.
-            Case SymOpID.三次軸  '5
+            Case SymOpID.逆射中心  '5
                 Uadd1To2()        '1 --> 2
                 '1I --> 2
                 Uadd1To2I()
 
             ' The inversion-axis cases call Uadd1To2RxyzI, while the rotation cases call
             ' Uadd1To2Rxyz.
-            Case SymOpID.四次反軸 '6
-                ' -4 
+            Case SymOpID.三角形逆 '6
+                ' -3 
 
                 If (yy - 33) ^ 2 + (xx - 33) ^ 2 < 100 Then
                     RGx = 1 : RGy = 1 : RGz = 1
@@ -242,7 +242,7 @@ Partial Public Class Form1
                     Uadd1To2RxyzI("G3")
                 End If
 
-            Case SymOpID.二次反軸 '7
+            Case SymOpID.四角形逆 '7
                 If (yy - 0) ^ 2 + (xx - 0) ^ 2 < 100 Then
                     RGx = 0 : RGy = 0 : RGz = 1
                     Uadd1To2RxyzI("G4")
@@ -268,14 +268,14 @@ Partial Public Class Form1
                     RGx = 0 : RGy = -1 : RGz = 0
                     Uadd1To2RxyzI("G4")
                 End If
-            Case SymOpID.六次反軸 '8
+            Case SymOpID.六角形逆 '8
                 If (yy - 0) ^ 2 + (xx - 0) ^ 2 < 100 Then
                     RGx = 0 : RGy = 0 : RGz = 1
                     Uadd1To2RxyzI("G6")
 
                 End If
 
-            Case SymOpID.逆射中心 ' 0 =-1 , inverse a point 
+            Case SymOpID.二圓弧 ' 0 
                 If (yy - 0) ^ 2 + (xx - 0) ^ 2 < 100 Then
                     RGx = 0 : RGy = 0 : RGz = 1
                     Uadd1To2Rxyz("G2")
@@ -377,7 +377,7 @@ Partial Public Class Form1
                     Debug.Print(" kkkkkk 4 ")
                 End If
 
-            Case SymOpID.鏡面 ' 1 mirror
+            Case SymOpID.三角形 ' 1
                 ' mirror list (0, 90), (0, -90), (90, 0), (90, 180), (45, 45), (45, 135)
                 ' (135, 135), (135, 45),(24, 66), (24, 114), (66, 159), (66, 201), (114, 156), (114, 204)
                 Debug.Print("xx,yy " & yy & "  " & xx)
@@ -408,7 +408,7 @@ Partial Public Class Form1
                     Uadd1To2Rxyz("G3")
                 End If
 
-            Case SymOpID.二次旋轉軸 ' 2
+            Case SymOpID.四角形 ' 2
                 ' always call Gn
                 If (yy - 0) ^ 2 + (xx - 0) ^ 2 < 100 Then
                     RGx = 0 : RGy = 0 : RGz = 1
@@ -436,7 +436,7 @@ Partial Public Class Form1
                     Uadd1To2Rxyz("G4")
                 End If
 
-            Case SymOpID.六次旋轉 ' 3
+            Case SymOpID.六角形 ' 3
                 ' always call Gn
                 If (yy - 0) ^ 2 + (xx - 0) ^ 2 < 100 Then
                     RGx = 0 : RGy = 0 : RGz = 1
