@@ -223,12 +223,12 @@ Partial Public Class Form1
                 End If
 
                 If (yy - 33) ^ 2 + (xx + 33) ^ 2 < 100 Then
-                    RGx = -1 : RGy = 1 : RGz = 1
+                    RGx = 1 : RGy = -1 : RGz = 1
                     Uadd1To2RxyzI("G3")
                 End If
 
                 If (yy + 33) ^ 2 + (xx - 33) ^ 2 < 100 Then
-                    RGx = 1 : RGy = -1 : RGz = 1
+                    RGx = -1 : RGy = 1 : RGz = 1
                     Uadd1To2RxyzI("G3")
                 End If
 
@@ -322,22 +322,22 @@ Partial Public Class Form1
                 End If
 
                 If (yy - 38) ^ 2 + (xx - 0) ^ 2 < 100 Then
-                    RGx = 1 : RGy = 0 : RGz = 0
+                    RGx = 1 : RGy = 0 : RGz = 1
                     Uadd1To2Rxyz("G2")
                 End If
 
                 If (yy + 38) ^ 2 + (xx - 0) ^ 2 < 100 Then
-                    RGx = -1 : RGy = 0 : RGz = 0
+                    RGx = -1 : RGy = 0 : RGz = 1
                     Uadd1To2Rxyz("G2")
                 End If
 
                 If (yy - 0) ^ 2 + (xx - 38) ^ 2 < 100 Then
-                    RGx = 0 : RGy = 1 : RGz = 0
+                    RGx = 0 : RGy = 1 : RGz = 1
                     Uadd1To2Rxyz("G2")
                 End If
 
                 If (yy - 0) ^ 2 + (xx + 38) ^ 2 < 100 Then
-                    RGx = 0 : RGy = -1 : RGz = 0
+                    RGx = 0 : RGy = -1 : RGz = 1
                     Uadd1To2Rxyz("G2")
                 End If
 
@@ -377,6 +377,26 @@ Partial Public Class Form1
                     Debug.Print(" kkkkkk 4 ")
                 End If
 
+                If (yy - 90 * sinLorderel(30)) ^ 2 + (xx - 90 * cosLorderel(30)) ^ 2 < 100 Then
+                    RGx = (sinLorderel(30)) : RGy = (cosLorderel(30)) : RGz = 0
+                    Uadd1To2Rxyz("G2")
+                End If
+
+                If (yy - 90 * sinLorderel(30)) ^ 2 + (xx + 90 * cosLorderel(30)) ^ 2 < 100 Then
+                    RGx = (sinLorderel(30)) : RGy = (-cosLorderel(30)) : RGz = 0
+                    Uadd1To2Rxyz("G2")
+                End If
+
+                If (yy + 90 * sinLorderel(30)) ^ 2 + (xx - 90 * cosLorderel(30)) ^ 2 < 100 Then
+                    RGx = (-sinLorderel(30)) : RGy = (cosLorderel(30)) : RGz = 0
+                    Uadd1To2Rxyz("G2")
+                End If
+
+                If (yy + 90 * sinLorderel(30)) ^ 2 + (xx + 90 * cosLorderel(30)) ^ 2 < 100 Then
+                    RGx = (-sinLorderel(30)) : RGy = (-cosLorderel(30)) : RGz = 0
+                    Uadd1To2Rxyz("G2")
+                End If
+
             Case SymOpID.三角形 ' 1
                 ' mirror list (0, 90), (0, -90), (90, 0), (90, 180), (45, 45), (45, 135)
                 ' (135, 135), (135, 45),(24, 66), (24, 114), (66, 159), (66, 201), (114, 156), (114, 204)
@@ -389,12 +409,12 @@ Partial Public Class Form1
                 End If
 
                 If (yy - 33) ^ 2 + (xx + 33) ^ 2 < 100 Then
-                    RGx = -1 : RGy = 1 : RGz = 1
+                    RGx = 1 : RGy = -1 : RGz = 1
                     Uadd1To2Rxyz("G3")
                 End If
 
                 If (yy + 33) ^ 2 + (xx - 33) ^ 2 < 100 Then
-                    RGx = 1 : RGy = -1 : RGz = 1
+                    RGx = -1 : RGy = 1 : RGz = 1
                     Uadd1To2Rxyz("G3")
                 End If
 

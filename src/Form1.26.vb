@@ -151,7 +151,7 @@ Partial Public Class Form1
 
                 Call plotA鏡6(10, 3)
 
-                Call plotA2346(0, "三角形", 0.0, 0.0, 1.0, "", 3, 2)
+                Call plotA2346(0, "三角形逆", 0.0, 0.0, 1.0, "", 3, 2)
 
                 ' Brushset must be set first; the centre disc of radius rcm0 is drawn by the
                 ' routine chosen by PlotFlag, and values other than 0, 1 or 2 draw none.
@@ -164,7 +164,7 @@ Partial Public Class Form1
 
             Case "3*1m"
                 Call plotA鏡6轉(10, 3)
-                Call plotA2346(0, "三角形", 0.0, 0.0, 1.0, "", 3, 2)
+                Call plotA2346(0, "三角形逆", 0.0, 0.0, 1.0, "", 3, 2)
                 Call plotAc26()
                 Call plotA鏡6(7, 1)
 
