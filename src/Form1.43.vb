@@ -262,6 +262,12 @@ Partial Public Class Form1
         ' point JC+1 gives the edge direction that is turned onto the x axis.
         JC2 = JC + 1
         VectorCrossNormFirst(FlatPP(JR, JC2, 1), FlatPP(JR, JC2, 2), FlatPP(JR, JC2, 3), 1, 0, 0, cx, cy, cz, cnet)
+        ' An edge already along +x needs no turn and one along -x a half turn; the cross product
+        ' then gives no axis, so the z axis is used.
+        If cx = 0 And cy = 0 And cz = 0 Then
+            cz = 1
+            If FlatPP(JR, JC2, 1) < 0 Then cnet = 180
+        End If
         FaceRG(cx, cy, cz, cnet)
         For i1 = 1 To NoFlatFace
             For j1 = 1 To FlatPoint

@@ -256,8 +256,10 @@ Partial Public Class Form1
 
         VectorCrossNormFirst(X, Y, Z, XX, YY, ZZ, Flatbx, Flatby, Flatbz, Flatas)
         ' Near 180 degrees the two vectors are almost opposite and their cross product gives no
-        ' usable axis. The edge direction is used as the axis instead.
-        If Flatas > 179 Then
+        ' usable axis; when the face already lies flat it gives none at all (angle 0), and the
+        ' face needs no turn or, lying face down, a half turn. The edge direction is the axis.
+        If Flatas = 0 And X * XX + Y * YY + Z * ZZ < 0 Then Flatas = 180
+        If Flatas > 179 Or Flatas = 0 Then
             Llength = Math.Sqrt(Math.Pow(Flatx1, 2) + Math.Pow(Flaty1, 2) + Math.Pow(Flatz1, 2))
             Flatbx = Flatx1 / Llength
             Flatby = Flaty1 / Llength
