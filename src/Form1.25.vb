@@ -261,8 +261,9 @@ Partial Public Class Form1
     End Sub
     Private Sub DrawStereoPG()
 
-        ' While YNDrawStereoPG is True, the picture box keeps its last image.
-        If YNDrawStereoPG = True Then Exit Sub
+        ' While YNDrawStereoPG is True, or once a form is chosen (the PG writers then draw
+        ' nothing), the picture box keeps its last image.
+        If YNDrawStereoPG = True Or MillerSelect <> "None" Then Exit Sub
 
         Dim i As Integer, strStringItem1 As String
         currentContextPG = BufferedGraphicsManager.Current

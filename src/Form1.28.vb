@@ -201,6 +201,14 @@ Partial Public Class Form1
                 myBufferPG.Render()
                 myBufferPG.Render(StereoPG.CreateGraphics)
                 StereoPG.Update()
+                ' Once a form is chosen the PG writers draw nothing, so the point group is drawn
+                ' as at its own choice.
+                If MillerSelect <> "None" Then
+                    InsertString = MillerSelect
+                    MillerSelect = "None"
+                    Call DrawStereoPG()
+                    MillerSelect = InsertString
+                End If
             Else
                 StereoPG.Visible = False
             End If
@@ -222,6 +230,7 @@ Partial Public Class Form1
                 myBufferMI.Render()
                 myBufferMI.Render(StereoMiller.CreateGraphics)
                 StereoMiller.Update()
+                If MillerSelect <> "None" Then Call DrawStereoMI()
             Else
                 StereoMiller.Visible = False
             End If
@@ -246,6 +255,13 @@ Partial Public Class Form1
                 myBufferSymOp.Render()
                 myBufferSymOp.Render(MillerSymOp.CreateGraphics)
                 MillerSymOp.Update()
+                ' Drawn as at the choice, storing the operator data that clicks on the panel read.
+                If MillerSelect <> "None" Then
+                    SymOpTotal = -1
+                    SymOpDataStoreYN = True
+                    Call DrawMillerSymOp()
+                    SymOpDataStoreYN = False
+                End If
             Else
                 MillerSymOp.Visible = False
             End If

@@ -109,7 +109,7 @@ Partial Public Class Form1
         For t1 As Integer = 1 To Idata - 1
             Call PlotLine3(xx(t1), yy(t1), xx(t1 + 1), yy(t1 + 1))
         Next t1
-        Call PlotStringScalePG("Consolas", cString, 12, xx(2) + 0.05, yy(2) + 0.03, 1.0, 255, 0, 0, 0)
+        Call PlotStringScale3("Consolas", cString, 12, StereoPolyhedronCx + (xx(2) + 0.05) * StereoPolyhedronScale, StereoPolyhedronCy + (yy(2) + 0.03) * StereoPolyhedronScale, 1.0, 255, 0, 0, 0)
     End Sub
 
 
