@@ -202,7 +202,7 @@ Partial Public Class Form1
         PlotLineScale(x1 - dxx, Y1 + dyy, x1 - dxx, Y1 - dyy)
         SuDeclar.penSet = New Pen(SuDeclar.SuQBcolor(colorp), widthsu - 1)
         PlotLineScale(x1 + dxx, Y1 + dyy, x1 + dxx, Y1 - dyy)
-        PlotStringScale("Consolas", SymbolSu, 14, x1 + dxx, Y1)
+        PlotStringScale("Consolas", SymbolSu, 14, x1 + dxx, Y1, 1)
 
     End Sub
 
@@ -224,7 +224,7 @@ Partial Public Class Form1
         PlotLineScale(x1 - dxx, Y1 + dyy, x1 - dxx, Y1 - dyy)
         SuDataTransfer.HeightColorPenSet(height, colorno)
         PlotLineScale(x1 + dxx, Y1 + dyy, x1 + dxx, Y1 - dyy)
-        PlotStringScale("Consolas", SymbolSu, 14, x1 + dxx, Y1)
+        PlotStringScale("Consolas", SymbolSu, 14, x1 + dxx, Y1, 1)
     End Sub
 
     ''' <summary>

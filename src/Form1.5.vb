@@ -256,7 +256,7 @@ Partial Public Class Form1
             QBBrush(M3) = New SolidBrush(Color.FromArgb(255, Rcc, Gbcolor, BBcolor))
             SuQBcolor(M3) = Color.FromArgb(255, Rcc, Gbcolor, BBcolor)
         Next
-        Dim ff As New FontFamily("Times New Roman")
+        fontFamily = New FontFamily("Times New Roman")
 
         currentContext3 = BufferedGraphicsManager.Current
 
