@@ -1,0 +1,91 @@
+Public Class NotesTests
+    ''' <summary>The sheets that have a caption: index = row * 7 + column of the caption grid.</summary>
+    Private Shared ReadOnly Sheets() As Integer = {0, 1, 2, 3, 4, 7, 8, 9, 10, 11}
+
+    ''' <summary>Moves the mouse over caption n (or anywhere for n = -1), as the user does.</summary>
+    Private Shared Sub Hover(ByVal f As Form1, ByVal n As Integer)
+        Dim x = If(n < 0, 10, 300 + 110 * (n Mod 7) + 55), y = If(n < 0, 10, 640 + 20 * (n \ 7) + 10)
+        TestForm.CallPrivate(f, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+    End Sub
+
+    ''' <summary>The pixels of rows y0 to y1 - 1 of the form's buffer, as the sheet was drawn there.</summary>
+    Private Shared Function Pixels(ByVal f As Form1, ByVal y0 As Integer, ByVal y1 As Integer) As Byte()
+        Using b As New Bitmap(f.ClientSize.Width, f.ClientSize.Height, Imaging.PixelFormat.Format32bppArgb)
+            Using g = Graphics.FromImage(b)
+                g.Clear(Color.White)
+                SuDeclar.myBuffer.Render(g)
+            End Using
+            Dim d = b.LockBits(New Rectangle(0, y0, b.Width, Math.Min(y1, b.Height) - y0), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+            Dim px(d.Stride * d.Height - 1) As Byte
+            Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
+            b.UnlockBits(d)
+            Return px
+        End Using
+    End Function
+
+    Private Shared Function OpenNotes() As Form1
+        Dim f = TestForm.Open()
+        f.PlotMode1.Checked = True
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Goes back to the normal mode before closing, so YNDisplayNotes does not reach the next test.</summary>
+    Private Shared Sub CloseNotes(ByVal f As Form1)
+        f.PlotMode0.Checked = True
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub EachCaptionShowsItsSheetAboveTheGrid()
+        Dim f = OpenNotes()
+        Try
+            Hover(f, -1)
+            Dim grid = Pixels(f, 640, 749)
+            Assert.True(Pixels(f, 0, 640).All(Function(p) p = 255), "an empty page above the captions")
+            Assert.Contains(grid, Function(p) p <> 255)
+            For Each n In Sheets
+                Hover(f, n)
+                Assert.True(Pixels(f, 0, 640).Any(Function(p) p <> 255), "sheet " & n & " is drawn")
+                Assert.True(grid.SequenceEqual(Pixels(f, 640, 749)), "sheet " & n & " keeps off the caption grid")
+            Next
+        Finally
+            CloseNotes(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PolyhedronSheetListsEveryNameOfForm()
+        Dim f = OpenNotes()
+        Try
+            Hover(f, 4)
+            Dim sheet = Pixels(f, 0, 640)
+            For i = 1 To 48
+                Dim name = SuDeclar.NameOfForm(i)
+                SuDeclar.NameOfForm(i) = "X"
+                Hover(f, 4)
+                SuDeclar.NameOfForm(i) = name
+                Assert.False(sheet.SequenceEqual(Pixels(f, 0, 640)), "form " & i & " is on the sheet")
+            Next
+        Finally
+            CloseNotes(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SheetsLeaveTheViewAndTheMonoclinicSettingAsTheyWere()
+        Dim f = OpenNotes()
+        Try
+            Dim view = CType(SuDeclar.Tmatrix.Clone(), Single(,)), pointColor = SuDeclar.PointColor
+            Dim bc = SuDeclar.單斜晶系bc, n14 = SuDeclar.N230(14)
+            Hover(f, 7)
+            Assert.Equal(view.Cast(Of Single), SuDeclar.Tmatrix.Cast(Of Single))
+            Assert.Equal(pointColor, SuDeclar.PointColor)
+            Hover(f, 11)
+            Assert.Equal(bc, SuDeclar.單斜晶系bc)
+            Assert.Equal(n14, SuDeclar.N230(14))
+        Finally
+            CloseNotes(f)
+        End Try
+    End Sub
+End Class
