@@ -74,12 +74,15 @@ Partial Public Class Form1
         Dim y0 As Single = SuDeclar.PlotStringY
         For i = 1 To 48
             If i Mod 24 = 1 Then
-                SuDeclar.PlotStringX = If(i = 1, 30, 480) : SuDeclar.PlotStringY = y0
+                SuDeclar.PlotStringX = If(i = 1, 30, 420) : SuDeclar.PlotStringY = y0
                 SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(12))
                 PlotStringScaleAddY("No. Form  [晶形]")
             End If
             SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(If(i Mod 2 = 1, 9, 2)))
-            PlotStringScaleAddY(i.ToString.PadLeft(3) & " " & SuDeclar.NameOfForm(i))
+            Dim t As String = i.ToString.PadLeft(3) & " " & SuDeclar.NameOfForm(i)
+            ' A long name puts its Chinese part on a second line, so the columns end left of the panel at x = 870.
+            If Len(t) > 48 Then PlotStringScaleAddY(Split(t, "[")(0)) : t = "    [" & Split(t, "[")(1)
+            PlotStringScaleAddY(t)
         Next
     End Sub
 
@@ -91,23 +94,22 @@ Partial Public Class Form1
     Private Sub Notes27()
         NotesTitle("Symbols Of Symmetry Elements",
                    "Axes and planes normal to the drawing. A * after a digit marks the bar: 4* = -4.")
-        Dim sy() As String = {"N2|2|two-fold rotation axis", "N21|21|two-fold screw axis",
-            "N3|3|three-fold rotation axis", "N31|31|three-fold screw axis, right", "N32|32|three-fold screw axis, left",
-            "N4|4|four-fold rotation axis", "N41|41|four-fold screw axis, right", "N42|42|four-fold screw axis, neutral",
-            "N43|43|four-fold screw axis, left", "N6|6|six-fold rotation axis", "N61|61|six-fold screw axis, right",
-            "N62|62|six-fold screw axis, right", "N63|63|six-fold screw axis, neutral", "N64|64|six-fold screw axis, left",
-            "N65|65|six-fold screw axis, left", "N1b|1*|centre of symmetry", "N3*|3*|three-fold rotoinversion axis",
-            "N4b|4*|four-fold rotoinversion axis", "N6b|6* = 3/m|six-fold rotoinversion axis",
-            "N2*|2/m|two-fold axis with centre", "N4*|4/m|four-fold axis with centre", "N6*|6/m|six-fold axis with centre",
-            "SOLID|m|mirror plane", "DASH|a, b|glide parallel to the drawing", "DOT|c|glide normal to the drawing",
-            "DASHDOT|n, d|diagonal or diamond glide"}
+        Dim sy() As String = {"N2|2|rotation axis", "N21|21|screw axis", "N3|3|rotation axis",
+            "N31|31|screw axis, right-handed", "N32|32|screw axis, left-handed", "N4|4|rotation axis",
+            "N41|41|screw axis, right-handed", "N42|42|screw axis, neutral", "N43|43|screw axis, left-handed",
+            "N6|6|rotation axis", "N61|61|screw axis, right-handed", "N62|62|screw axis, right-handed",
+            "N63|63|screw axis, neutral", "N64|64|screw axis, left-handed", "N65|65|screw axis, left-handed",
+            "N1b|1*|centre of symmetry", "N3*|3*|rotoinversion axis", "N4b|4*|rotoinversion axis",
+            "N6b|6* = 3/m|rotoinversion axis", "N2*|2/m|axis with centre", "N4*|4/m|axis with centre",
+            "N6*|6/m|axis with centre", "SOLID|m|mirror plane", "DASH|a, b|glide along the drawing",
+            "DOT|c|glide normal to drawing", "DASHDOT|n, d|diagonal, diamond glide"}
         Dim ps As Single = PlotScale, tm(,) As Single = SuDeclar.Tmatrix, pc As String = SuDeclar.PointColor
         PlotScale = 70 : SuDeclar.PointColor = "0" : SuDeclar.Tmatrix = New Single(4, 4) {}
         SuSubFun.D3Origin(SuDeclar.Tmatrix)
         Dim y0 As Single = SuDeclar.PlotStringY + 14
         For i = 0 To sy.Length - 1
             Dim p() As String = Split(sy(i), "|")
-            Dim x As Single = 30 + 340 * (i \ 9), y As Single = y0 + 50 * (i Mod 9)
+            Dim x As Single = 30 + 270 * (i \ 9), y As Single = y0 + 50 * (i Mod 9)
             SuDeclar.PlotStringX = x + 60 : SuDeclar.PlotStringY = y
             SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(If(i Mod 2 = 0, 9, 2)))
             PlotStringScaleAddY(p(1)) : PlotStringScaleAddY(p(2))
@@ -175,7 +177,7 @@ Partial Public Class Form1
         Dim y0 As Single = SuDeclar.PlotStringY
         For i = 0 To w.Length - 1
             Dim p() As String = Split(w(i), "|")
-            Dim x As Single = 30 + 540 * (i \ 23), y As Single = y0 + 16 * (i Mod 23)
+            Dim x As Single = 30 + 420 * (i \ 23), y As Single = y0 + 16 * (i Mod 23)
             SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(If(i Mod 2 = 0, 9, 2)))
             SuDeclar.PlotStringX = x : SuDeclar.PlotStringY = y : PlotStringScaleAddY(p(0))
             SuDeclar.PlotStringX = x + 120 : SuDeclar.PlotStringY = y : PlotStringScaleAddY(p(1))
@@ -195,9 +197,10 @@ Partial Public Class Form1
         rows.Add(New String("-"c, 96))
         For Each s As String In pt
             Dim p() As String = Split(s, "|")
-            Dim r As String = String.Format("{0,-16}{1,-12}", p(0), p(1))
+            Dim r As String = String.Format("{0,-16}{1,-12}", p(0), p(1)), k As Integer = 0
             For Each n As String In Split(p(2))
-                r &= (SuDeclar.N230(CInt(n)) & " (" & n & ")").PadRight(23)
+                If k = 3 Then rows.Add(r) : r = Space(28) : k = 0
+                r &= (SuDeclar.N230(CInt(n)) & " (" & n & ")").PadRight(22) : k += 1
             Next
             rows.Add(r)
         Next
@@ -205,7 +208,7 @@ Partial Public Class Form1
         rows.Add("The Patterson function is centrosymmetric. Its symmetry is the Laue class of the crystal with")
         rows.Add(" the crystal's lattice centring, and without translations: screw axes become rotation axes and")
         rows.Add(" glide planes become mirror planes.")
-        rows.Add("For example P 21/c gives P 2/m, and F d d 2 gives F 2/m 2/m 2/m: 24 Patterson symmetries in all.")
+        rows.Add("For example P 21/c gives P 2/m and F d d 2 gives F 2/m 2/m 2/m; 24 Patterson symmetries in all.")
         NotesRows(rows.ToArray)
     End Sub
 
@@ -221,19 +224,19 @@ Partial Public Class Form1
             SuDeclar.單斜晶系bc = s : SuMakeStep.Name230()
             rows.Add(s & "=2: unique axis " & s)
             For i = 3 To 15
-                r &= (i.ToString.PadLeft(4) & " " & SuDeclar.N230(i)).PadRight(16)
+                r &= (i.ToString.PadLeft(2) & " " & SuDeclar.N230(i)).PadRight(15)
                 If i = 9 Or i = 15 Then rows.Add(" " & r) : r = ""
             Next
         Next
         SuDeclar.單斜晶系bc = bc : SuMakeStep.Name230()
         rows.Add(New String("-"c, 96))
         rows.Add("Origin choice 1: origin at a point of highest site symmetry. Origin choice 2: origin at 1*.")
-        rows.Add(" With SpaceGroup and b=2 the program builds these groups with origin choice 2, with c=2 choice 1:")
+        rows.Add(" SpaceGroup with b=2 builds these groups in origin choice 2, with c=2 in choice 1:")
         Dim k As Integer = 0
         For i = 16 To 230
             If SuDeclar.AlternativeStep(i) <> "" Then
                 r &= (i.ToString.PadLeft(4) & " " & SuDeclar.N230(i)).PadRight(21) : k += 1
-                If k Mod 5 = 0 Then rows.Add(" " & r) : r = ""
+                If k Mod 4 = 0 Then rows.Add(" " & r) : r = ""
             End If
         Next
         If r <> "" Then rows.Add(" " & r) : r = ""
@@ -241,7 +244,7 @@ Partial Public Class Form1
         rows.Add("R groups: hexagonal axes (triple cell a=b, c, γ=120°, centred at 2/3,1/3,1/3 and 1/3,2/3,2/3)")
         rows.Add(" or rhombohedral axes (primitive cell a=b=c, α=β=γ). The symbol is the same in both:")
         For i = 1 To 230
-            If SuDeclar.N230(i).StartsWith("R") Then r &= (i.ToString.PadLeft(4) & " " & SuDeclar.N230(i)).PadRight(16)
+            If SuDeclar.N230(i).StartsWith("R") Then r &= (i.ToString.PadLeft(4) & " " & SuDeclar.N230(i)).PadRight(14)
         Next
         rows.Add(" " & r)
         NotesRows(rows.ToArray)
