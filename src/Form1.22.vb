@@ -187,6 +187,14 @@ a1:
 
         Call AllPlot()
     End Sub
+    Private Sub cmdAddR0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAddR0.Click, cmdAddR1.Click, cmdAddR2.Click, cmdAddR3.Click, cmdAddR4.Click, cmdAddR5.Click
+        If sender.Equals(cmdAddR0) Then cmdAddR_Click(0)
+        If sender.Equals(cmdAddR1) Then cmdAddR_Click(1)
+        If sender.Equals(cmdAddR2) Then cmdAddR_Click(2)
+        If sender.Equals(cmdAddR3) Then cmdAddR_Click(3)
+        If sender.Equals(cmdAddR4) Then cmdAddR_Click(4)
+        If sender.Equals(cmdAddR5) Then cmdAddR_Click(5)
+    End Sub
     Public Sub cmdAddR_Click(ByVal Index As Integer)
         Dim i As Integer
         ' Even indices give the positive axis and odd indices the negative one, with axis = Index

@@ -464,11 +464,6 @@ Partial Public Class Form1
             Call Make平面群()
 
         End If
-        ' Option單斜晶(0) rebuilds the lists and calls List空間群Su again, so this run continues only
-        ' after a full nested pass.
-        If AlternativeStep(SGNo) = "" And Op群1.Checked = True And Option單斜晶1.Checked = True Then
-            Call Option單斜晶(0)
-        End If
         If 空間點平面群 = 1 Then
             Select Case BLselect
                 Case "單斜晶", "三斜晶"
@@ -557,7 +552,7 @@ Partial Public Class Form1
     End Sub
     Public Sub MakeStepCode()
 
-        If Option單斜晶1.Checked = True And Op群1.Checked = True Then
+        If Option單斜晶1.Checked = True And Op群1.Checked = True And AlternativeStep(SgNo) <> "" Then
             Call MakeAlternativeStep()
         Else
             Call MakeStepCodeNormal()

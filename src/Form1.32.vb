@@ -315,7 +315,7 @@ Partial Public Class Form1
                 OneStepSu.Text = OneStepCode(1)
                 IchoiceSu = 3
                 MakePG()
-                NoStepCount = 0
+                NoStepCount = 0 : MaxSteps = 0
                 AllPlot()
             End If
         Else
@@ -323,7 +323,7 @@ Partial Public Class Form1
             S230Select = OneStepCode(NoStepCount)
             If M230Select = "1" Then
                 AllPlot()
-            ElseIf M230Select = "000-1*" Or M230Select = "000-4*" Or M230Select = "000-3*" Or M230Select = "000-6*" Then
+            ElseIf M230Select = "000-1*" Or M230Select = "000-4*" Or M230Select = "000-3*" Or M230Select = "000-6*" Or M230Select = "1*" Or M230Select = "4*" Or M230Select = "3*" Or M230Select = "6*" Then
                 MaxSteps = MaxSteps + 1
                 If MaxSteps > 10 Then Exit Sub
 
@@ -335,13 +335,13 @@ Partial Public Class Form1
                 UaddFTo2()
                 NoF = 0
                 Select Case M230Select
-                    Case "000-1*"
+                    Case "000-1*", "1*"
                         Uadd1To2RxyzI("z1")
-                    Case "000-4*"
+                    Case "000-4*", "4*"
                         Uadd1To2RxyzI("z4")
-                    Case "000-3*"
+                    Case "000-3*", "3*"
                         Uadd1To2RxyzI("z3")
-                    Case "000-6*"
+                    Case "000-6*", "6*"
                         Uadd1To2RxyzI("z6")
                 End Select
                 Uadd2ToFWithDelete()

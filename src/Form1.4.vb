@@ -374,7 +374,7 @@ Partial Public Class Form1
         SuDeclar.iWidthL = 2
         SuDeclar.iWidthH = 3
         SuDeclar.Arrowd1 = 0.24 : SuDeclar.Arrowd2 = 0.64 : SuDeclar.Arrowlength = 0.3
-        SuDeclar.MaxPoints = 3000
+        SuDeclar.MaxPoints = 5000
         SuDeclar.Suindex.FlatPlotPatternTest = 0
         SuDeclar.OffTempForStudent = False
 

@@ -184,6 +184,15 @@ Partial Public Class Form1
         MotifSelect.Items.Add("LFlagYZ-y")
         MotifSelect.Items.Add("LFlagZX-z")
     End Sub
+    Private Sub MotifSelect_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MotifSelect.SelectedIndexChanged
+        If MotifSelect.SelectedItems.Count <> 1 Then Exit Sub
+        MotifSelectId = MotifSelect.SelectedItem
+        LBGeneralPoition.Items.Clear()
+        IchoiceSu = 3
+        MakePG()
+        NoStepCount = 0 : MaxSteps = 0
+        OneStepSu.Text = OneStepCode(NoStepCount + 1)
+    End Sub
     ''' <summary>
     ''' Clears the list before refilling it, so calling this again does not duplicate entries.
     ''' </summary>

@@ -448,7 +448,7 @@ Partial Public Class Form1
     End Sub
     '----------------------------------------------------------------------
     Private Sub OneStepOneMotif_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OneStepOneMotif.Click
-        IchoiceSu = 3
+        IchoiceSu = 3 : MaxSteps = 0
         MakePG()
     End Sub
     '----------------------------------------------------------------------

@@ -469,8 +469,8 @@ Module SuDeclar
     Public ObjectC(30, 4) As Single
     Public Cmatrix(4, 4) As Single
     Public UR(3) As String
-    Public xYz1(4000, 30, 4) As Single
-    Public Attri1(4000, 5) As Integer
+    Public xYz1(8000, 30, 4) As Single
+    Public Attri1(8000, 5) As Integer
     ''' <summary>
     ''' Each of xYz2, xYz3, xYzF, xYzFp and xYzP holds 8001 × 31 × 5 = 1,240,155 Singles, about 5 MB
     ''' each and about 25 MB together.

@@ -52,9 +52,9 @@ Partial Module SuMakeStep
                 Rbb3 = 0
 
                 vc = Sqrt(RRR3(3, 1) * RRR3(3, 1) + RRR3(3, 2) * RRR3(3, 2) + RRR3(3, 3) * RRR3(3, 3))
-                Rc1 = (RRR3(3, 1) / vc) * (r3(3) + e)
-                Rc2 = (RRR3(3, 2) / vc) * (r3(3) + e)
-                Rc3 = (RRR3(3, 3) / vc) * (r3(3) + e)
+                Rcc1 = (RRR3(3, 1) / vc) * (r3(3) + e)
+                Rcc2 = (RRR3(3, 2) / vc) * (r3(3) + e)
+                Rcc3 = (RRR3(3, 3) / vc) * (r3(3) + e)
 
             Case "六方晶", "菱形晶"  'a1=a2≠c
                 Raa1 = r3(1) + e
