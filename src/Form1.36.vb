@@ -269,6 +269,7 @@ Partial Public Class Form1
         OneStepSu.Enabled = True
         No1 = 0
         NoStepCount = 0
+        MaxSteps = 0
         YN單步操作 = 1
     End Sub
 

@@ -20,7 +20,7 @@ Partial Public Class Form1
                 Len2 = Len(Ipp)
                 If Len2 < 4 Or Len2 > 6 Then Exit Sub
 
-                Dim Su As Integer = CInt(Mid(Ipp, 1, 3))
+                Dim Su As String = Mid(Ipp, 1, 3)
                 abc = CStr(Su)
                 T01q3hFor(Mid(abc, 1, 1), v1)
                 T01q3hFor(Mid(abc, 2, 1), v2)

@@ -71,6 +71,12 @@ Partial Public Class Form1
     Private Sub GB晶體結構_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GB晶體結構.Enter
 
     End Sub
+    Private Sub 晶體結構cmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 晶體結構cmd.Click
+        ' The first selected structure is built; its data row is its list index + 1.
+        cryID = 晶體結構.SelectedIndex + 1
+        GBStructurePlot.Visible = True
+        Call cryStructure()
+    End Sub
 
 
     Private Sub ListT3axis_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListT3axis.SelectedIndexChanged

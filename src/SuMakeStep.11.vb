@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Partial Module SuMakeStep
-    Public Sub CheckAtom(ByVal AtomN As Integer, ByRef Aradius As Single, ByRef Acolor As Integer, ByRef Atomtype As Integer)
+    Public Sub CheckAtom(ByVal AtomN As String, ByRef Aradius As Single, ByRef Acolor As Integer, ByRef Atomtype As Integer)
         Dim str記号(1) As String
         Dim i As Integer, ColStr As String
 
