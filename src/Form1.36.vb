@@ -228,7 +228,7 @@ Partial Public Class Form1
             For NoLabel = 1 To Val(cryData(cryID, 4))
                 If cryAtom(cryID, NoLabel, 2) = "" Then MsgBox("No Atom ?!") : Exit Sub
 
-                Call CheckAtom(cryAtom(cryID, NoLabel, 1), CF, aRaius, pararNo)
+                CF = 0 : Call CheckAtom(cryAtom(cryID, NoLabel, 1), CF, aRaius, pararNo)
                 If CF = 0 Then MsgBox(cryAtom(cryID, NoLabel, 1) & "'s raius is zero ?") : Exit Sub
 
                 ' Scales the radius for drawing, for example CF=100 gives 0.5.
