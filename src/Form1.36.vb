@@ -180,6 +180,8 @@ Partial Public Class Form1
 
         YN晶體結構 = 1
         YN2D3D = 3
+        ' A structure is made of balls; StatisticDistance gathers distances only for a ball motif.
+        MotifSelectId = "Ball-xyz-C"
         YN晶體結構ColorSorting = 0
         空間點平面群 = 1
         點線面體 = 0

@@ -60,7 +60,8 @@ Public Class StructuresTests
     End Sub
 
     ' Rutile's O is given by x y z, Niccolite by Wyckoff letters (2a and 2c of ppSGSu), Wurtzite by
-    ' fractions in a hexagonal cell; all three are entered one after another in the same form.
+    ' fractions in a hexagonal cell; all three are entered one after another in the same form, and
+    ' Wurtzite after a flag motif still gets its distances.
     <Fact>
     Public Sub PositionsByXyzByLetterAndHexagonal()
         Dim f = TestForm.Open()
@@ -79,6 +80,8 @@ Public Class StructuresTests
             Assert.True(HasAtom("As", 1 / 3, 2 / 3, 0.25))
             Assert.True(HasAtom("As", 2 / 3, 1 / 3, 0.75))
 
+            ' A hexagonal space group chosen before leaves a flag motif.
+            SuDeclar.MotifSelectId = "LFlagXY-xy-H"
             EnterStructure(f, "Wurtzite")
             StepToEnd(f)
             Assert.True(HasAtom("Zn", 1 / 3, 2 / 3, 0))
