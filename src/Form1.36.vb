@@ -180,6 +180,8 @@ Partial Public Class Form1
 
         YN晶體結構 = 1
         YN2D3D = 3
+        ' A structure is made of balls; StatisticDistance gathers distances only for a ball motif.
+        MotifSelectId = "Ball-xyz-C"
         YN晶體結構ColorSorting = 0
         空間點平面群 = 1
         點線面體 = 0
@@ -228,7 +230,7 @@ Partial Public Class Form1
             For NoLabel = 1 To Val(cryData(cryID, 4))
                 If cryAtom(cryID, NoLabel, 2) = "" Then MsgBox("No Atom ?!") : Exit Sub
 
-                Call CheckAtom(cryAtom(cryID, NoLabel, 1), CF, aRaius, pararNo)
+                CF = 0 : Call CheckAtom(cryAtom(cryID, NoLabel, 1), CF, aRaius, pararNo)
                 If CF = 0 Then MsgBox(cryAtom(cryID, NoLabel, 1) & "'s raius is zero ?") : Exit Sub
 
                 ' Scales the radius for drawing, for example CF=100 gives 0.5.
@@ -269,6 +271,7 @@ Partial Public Class Form1
         OneStepSu.Enabled = True
         No1 = 0
         NoStepCount = 0
+        MaxSteps = 0
         YN單步操作 = 1
     End Sub
 
