@@ -355,7 +355,7 @@ Partial Public Class Form1
 
         Call AllInitialPenBrushG1()
 
-        Call All控制盤初始設定()
+        Call All控制盤初始設定原始設定()
         Call origincoordinate(0)
         OnOff = True
 

@@ -177,6 +177,8 @@ Partial Public Class Form1
     ''' re-applies the visibility rules used in All控制盤初始設定.
     ''' </summary>
     Private Sub All控制盤初始設定原始設定()
+        ' The column below is stacked in the designer's pixels (6×12 font); where the font measures larger (Mono) its groups were scaled up past 154×740, so scale them back.
+        ContainerSu.Scale(New SizeF(6 / Me.CurrentAutoScaleDimensions.Width, 12 / Me.CurrentAutoScaleDimensions.Height))
         SuDeclar.PicOutWidth = 870
         SuDeclar.PicOutHeight = 740
         ContainerSu.Left = SuDeclar.PicOutWidth
@@ -317,6 +319,9 @@ Partial Public Class Form1
         SuDeclar.pTestWidth = NetPlotMake.Width
         SuDeclar.pTestScale = SuDeclar.FlatpicMakeScale
         WWpTestFrame(SuDeclar.pTestWidth)
+        GroupTest.Top = NetPlotMake.Top
+        SmallFig.Left = GroupTest.Left : SmallFig.Top = GroupTest.Top + GroupTest.Height
+        SmallFigF.Left = SmallFig.Left + SmallFig.Width : SmallFigF.Top = SmallFig.Top
         GroupTest.Visible = False
         SmallFig.Visible = False
         SmallFigF.Visible = False
