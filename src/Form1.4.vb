@@ -361,7 +361,6 @@ Partial Public Class Form1
     ''' time the form regains focus.
     ''' </summary>
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        SuDeclar.SuFlag = False
         SuDeclar.YNPlotMotif = True
         SuDeclar.SymOpDataStoreYN = False
         SuDeclar.SymOpMirrorSortYN = False

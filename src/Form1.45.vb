@@ -110,10 +110,6 @@ Partial Public Class Form1
         End If
 
         VTest題號.Maximum = pTest已有題數 + 1
-        ' pTestS of the current question is copied forward, so the new question takes its
-        ' settings.
-        pTestS(VTest題號.Value + 1, 1) = pTestS(VTest題號.Value, 1)
-        pTestS(VTest題號.Value + 1, 2) = pTestS(VTest題號.Value, 2)
 
         If pTest已有題數 = VTest題號.Value Then
             pTest已有題數 = VTest題號.Maximum
@@ -129,6 +125,10 @@ Partial Public Class Form1
             VTest題號.Value = VTest題號.Value + 1
             WWpTestDataInitial(VTest題號.Value)
         End If
+        ' pTestS of the previous question is copied forward after the shift, so the new question
+        ' takes its settings.
+        pTestS(VTest題號.Value, 1) = pTestS(VTest題號.Value - 1, 1)
+        pTestS(VTest題號.Value, 2) = pTestS(VTest題號.Value - 1, 2)
 
         VTest選項.Value = 0  '''選項從頭開始
         VTest題號b()
@@ -187,6 +187,7 @@ Partial Public Class Form1
     Private Sub WWpTest題號2題號(ByVal n1題號 As Integer, ByVal n2題號 As Integer)
         Dim n1選項 As Integer
 
+        pTestS(n2題號, 0) = pTestS(n1題號, 0)
         pTestS(n2題號, 1) = pTestS(n1題號, 1)
         pTestS(n2題號, 2) = pTestS(n1題號, 2)
         ' Only options 0 to 5 are copied.

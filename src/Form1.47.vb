@@ -347,7 +347,7 @@ Partial Public Class Form1
                     SGRIDF.Value = 0
                     SverticeF.Value = SmallFlatMake(No, SGRIDF.Value).vertice
                     SpatternF.Value = SmallFlatMake(No, SGRIDF.Value).Pattern
-                    SratioF.Value = SmallFlatMake(No, SGRIDF.Value).Rratio
+                    SratioF.Value = SmallFlatMake(No, SGRIDF.Value).Rratio * 10
                     SthedaF.Value = SmallFlatMake(No, SGRIDF.Value).Theda
                 End If
                 SplaneF.Maximum = No

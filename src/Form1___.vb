@@ -280,11 +280,6 @@ Partial Public Class Form1
     ''' included.
     ''' </summary>
     Private Sub PtestFile一摺_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PtestFile一摺.Click, PtestFile二摺.Click
-        ' Value is set to 0 before Maximum is lowered to 9, so the value is inside the new range.
-        SGRID.Value = 0
-        SGRID.Maximum = 9
-        SGRIDF.Value = 0
-        SGRIDF.Maximum = 9
         If sender.Equals(PtestFile一摺) Or sender.Equals(PtestFile二摺) Then
             WWSmallFigInitial()
             ListBL.SelectedItem = "Monoclinic"
@@ -306,6 +301,12 @@ Partial Public Class Form1
                 xplusE(1)
             Next
         End If
+        ' Set after List米勒指數 is chosen above, whose handler lowers the Maximums to 0. Value is
+        ' set to 0 before Maximum is changed to 9, so the value is inside the new range.
+        SGRID.Value = 0
+        SGRID.Maximum = 9
+        SGRIDF.Value = 0
+        SGRIDF.Maximum = 9
 
         ' The fold count is set after the shared setup and before the redraw that uses it.
         If sender.Equals(PtestFile一摺) Then

@@ -232,8 +232,7 @@ Module SuSubFun
 
     End Sub
     '代表用向量作外積時，當時已決定向量方向為 a->b or a<-b
-    Sub NormVector(ByVal c1 As Single, ByVal c2 As Single, ByRef c3 As Single)
-        '代表用 n1 c1 作外積, 得到 n3
+    Sub NormVector(ByRef c1 As Single, ByRef c2 As Single, ByRef c3 As Single)
         Dim c As Single
         c = Math.Sqrt(c1 * c1 + c2 * c2 + c3 * c3)
         c1 /= c
