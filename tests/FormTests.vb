@@ -27,6 +27,7 @@ Public Class FormTests
         Dim f = TestForm.Open()
         Try
             TestForm.ChooseForm(f, "Cubic", "43*2*", "100")
+            Assert.StartsWith("Cube ", SuDeclar.NameOfForm(SuDeclar.NoOfForm))
             AssertSolid(4)
             Assert.Equal(6, SuDeclar.NoOfFace)
             Assert.Equal(6, SuDeclar.Flat已連接面數)
