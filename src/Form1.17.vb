@@ -158,11 +158,12 @@ Partial Public Class Form1
     Private Sub DrawLine晶體結構(ByVal iline As Object)
         Dim ja, jn As Int32
         ' A non-positive first attribute marks an atom. Its negated value, scaled by
-        ' HScroll3.Value / 10000, is the radius in pixels. Example: -500 with the scroll at 2000
-        ' gives 100 pixels.
+        ' HScroll3.Value / 10000, is the radius in cell units, as the bond ends are trimmed, and
+        ' PlotScale turns it into pixels. Example: -500 with the scroll at 2000 and PlotScale 40
+        ' gives 0.1 units, 4 pixels.
         If AttriFp(iline, 0) <= 0 Then
             penSet = New Pen(Color.FromArgb(255, 220, 220, 220), 1)
-            Call PlotCircle(xYzP(iline, 1, 1), xYzP(iline, 1, 2), -AttriFp(iline, 0) * HScroll3.Value / 10000)
+            Call PlotCircle(xYzP(iline, 1, 1), xYzP(iline, 1, 2), -AttriFp(iline, 0) * HScroll3.Value / 10000 * PlotScale)
             penSet = New Pen(Color.FromArgb(255, 180, 180, 180), 1)
             ' The label sits 0.25 plot units left of and above the centre, because y is flipped on
             ' screen.

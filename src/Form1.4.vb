@@ -177,8 +177,10 @@ Partial Public Class Form1
     ''' re-applies the visibility rules used in All控制盤初始設定.
     ''' </summary>
     Private Sub All控制盤初始設定原始設定()
-        ' The column below is stacked in the designer's pixels (6×12 font); where the font measures larger (Mono) its groups were scaled up past 154×740, so scale them back.
-        ContainerSu.Scale(New SizeF(6 / Me.CurrentAutoScaleDimensions.Width, 12 / Me.CurrentAutoScaleDimensions.Height))
+        ' The column and the panels below are placed in the designer's pixels (6×12 font); where the font measures larger (Mono) they were scaled up (the column past 154×740), so scale them back.
+        For Each c As Control In Me.Controls
+            c.Scale(New SizeF(6 / Me.CurrentAutoScaleDimensions.Width, 12 / Me.CurrentAutoScaleDimensions.Height))
+        Next
         SuDeclar.PicOutWidth = 870
         SuDeclar.PicOutHeight = 740
         ContainerSu.Left = SuDeclar.PicOutWidth

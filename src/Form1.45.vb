@@ -104,7 +104,7 @@ Partial Public Class Form1
         Dim N1, N2 As Integer
 
         ' This check runs before anything is moved, so a full test is left unchanged.
-        If VTest題號.Value = pTest題數最多 Then
+        If pTest已有題數 = pTest題數最多 Then
             MsgBox("題數最多" & pTest題數最多 & ",不能再增加了")
             Exit Sub
         End If

@@ -66,14 +66,15 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' The 48 crystal forms by number, read from NameOfForm, in two columns of 24.
+    ''' The 48 crystal forms by number, read from NameOfForm, in two columns: 1 - 21 end above the
+    ''' Crystal Form box (x &lt; 222 from y = 472), 22 - 48 run on beside it.
     ''' </summary>
     Private Sub Notes04()
         NotesTitle("The 48 Crystal Forms")
         SuDeclar.PlotStringSize = 12
         Dim y0 As Single = SuDeclar.PlotStringY
         For i = 1 To 48
-            If i Mod 24 = 1 Then
+            If i = 1 Or i = 22 Then
                 SuDeclar.PlotStringX = If(i = 1, 30, 420) : SuDeclar.PlotStringY = y0
                 SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(12))
                 PlotStringScaleAddY("No. Form  [晶形]")
@@ -90,6 +91,7 @@ Partial Public Class Form1
     ''' A legend of the symmetry-element symbols: the axes are drawn by OSsymbolPlot as seen along
     ''' the axis, the plane lines by PlotLine in the dash styles OSSymbol3DMab gives each plane.
     ''' The view matrix, scale and point colour are set for the legend and put back afterwards.
+    ''' The first column holds 6 symbols, above the Crystal Form box, the other two 10 each.
     ''' </summary>
     Private Sub Notes27()
         NotesTitle("Symbols Of Symmetry Elements",
@@ -109,7 +111,7 @@ Partial Public Class Form1
         Dim y0 As Single = SuDeclar.PlotStringY + 14
         For i = 0 To sy.Length - 1
             Dim p() As String = Split(sy(i), "|")
-            Dim x As Single = 30 + 270 * (i \ 9), y As Single = y0 + 50 * (i Mod 9)
+            Dim x As Single = 30 + 270 * If(i < 6, 0, (i + 4) \ 10), y As Single = y0 + 46 * If(i < 6, i, (i + 4) Mod 10)
             SuDeclar.PlotStringX = x + 60 : SuDeclar.PlotStringY = y
             SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(If(i Mod 2 = 0, 9, 2)))
             PlotStringScaleAddY(p(1)) : PlotStringScaleAddY(p(2))
@@ -125,7 +127,8 @@ Partial Public Class Form1
 
     ''' <summary>
     ''' The lattice direction each position of the Hermann-Mauguin symbol refers to, per crystal
-    ''' system, with example groups from N230 split into the same positions.
+    ''' system, with example groups from N230 split into the same positions. The table ends above
+    ''' the Crystal Form box (x &lt; 222 from y = 472), the notes under it stand right of the box.
     ''' </summary>
     Private Sub Notes08()
         NotesTitle("Positions In The Hermann-Mauguin Symbol",
@@ -135,7 +138,6 @@ Partial Public Class Form1
             "Trigonal|[001]|<100>|<1-10>|152 164 167", "Hexagonal|[001]|<100>|<1-10>|186 194",
             "Cubic|<100>|<111>|<110>|198 230"}
         Dim rows As New List(Of String)
-        rows.Add(New String("-"c, 96))
         For Each s As String In hm
             Dim p() As String = Split(s, "|")
             rows.Add(String.Format("{0,-34}{1,-18}{2,-18}{3}", p(0), p(1), p(2), p(3)))
@@ -148,17 +150,20 @@ Partial Public Class Form1
                 rows.Add(r)
             Next
         Next
-        rows.Add(New String("-"c, 96))
-        rows.Add("Each position names the axis along that direction and the plane normal to it (21/c: 21 and c).")
-        rows.Add(" A 1 in a position means no symmetry along that direction.")
-        rows.Add("Monoclinic: b unique gives 1 x 1, c unique gives 1 1 x (the b=2 / c=2 option).")
-        rows.Add("Trigonal and hexagonal on hexagonal axes; R groups on rhombohedral axes: [111], <1-10>.")
-        rows.Add(" <1-10> stands for [1-10], [120] and [-2-10].")
         NotesRows(rows.ToArray)
+        SuDeclar.PlotStringX = 230
+        NotesRows(New String("-"c, 70),
+                  "Each position names the axis along that direction and the plane",
+                  " normal to it (21/c: 21 and c). A 1 means no symmetry there.",
+                  "Monoclinic: b unique gives 1 x 1, c unique gives 1 1 x",
+                  " (the b=2 / c=2 option).",
+                  "Trigonal and hexagonal on hexagonal axes; R groups on rhombohedral",
+                  " axes: [111], <1-10>. <1-10> stands for [1-10], [120] and [-2-10].")
     End Sub
 
     ''' <summary>
-    ''' A Chinese-English glossary of the terms the controls and lists use, in two column pairs.
+    ''' A Chinese-English glossary of the terms the controls and lists use, in two column pairs: 20
+    ''' terms above the Crystal Form box (x &lt; 222 from y = 472), the others beside it.
     ''' </summary>
     Private Sub Notes09()
         NotesTitle("名詞   Terms (中文 - English)")
@@ -177,7 +182,7 @@ Partial Public Class Form1
         Dim y0 As Single = SuDeclar.PlotStringY
         For i = 0 To w.Length - 1
             Dim p() As String = Split(w(i), "|")
-            Dim x As Single = 30 + 420 * (i \ 23), y As Single = y0 + 16 * (i Mod 23)
+            Dim x As Single = 30 + 420 * If(i < 20, 0, 1), y As Single = y0 + 16 * If(i < 20, i, i - 20)
             SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(If(i Mod 2 = 0, 9, 2)))
             SuDeclar.PlotStringX = x : SuDeclar.PlotStringY = y : PlotStringScaleAddY(p(0))
             SuDeclar.PlotStringX = x + 120 : SuDeclar.PlotStringY = y : PlotStringScaleAddY(p(1))

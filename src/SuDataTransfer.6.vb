@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 Partial Module SuDataTransfer
 	
-	Sub UaddxToxDelete(ByVal NoX As Integer, ByVal AttriX(,) As Integer, ByRef xYzX(,,) As Single) '刪除對稱晶面
+	Sub UaddxToxDelete(ByRef NoX As Integer, ByVal AttriX(,) As Integer, ByRef xYzX(,,) As Single) '刪除對稱晶面
         Dim Distance1, Distance2 As Single
 		Dim FaceType, Jno3(30), no9(30) As Integer
         Dim No, j, jP, JC As Integer

@@ -171,10 +171,14 @@ Public Class GroupsTests
         Try
             PickGroup(f, "Cubic", 221)
             Dim lowest = Function() Enumerable.Range(1, SuDeclar.NoBLp).Min(Function(i) SuDeclar.xYzBLp(i, 1, 3))
-            Dim before = lowest(), lines = SuDeclar.NoBLline
-            Click(f.cmdAddR5)                   ' -c
-            Assert.Equal(before - SuDeclar.RRR3(3, 3), lowest(), 3)
-            Assert.True(SuDeclar.NoBLline > lines)
+            Dim before = lowest()
+            For i = 1 To 3
+                Click(f.cmdAddR5)               ' -c
+            Next
+            Assert.Equal(before - 3 * SuDeclar.RRR3(3, 3), lowest(), 3)
+            ' A row of 4 cells: 5 x 4 corners, 4 x 4 edges along c and 5 x 4 across it.
+            Assert.Equal(20, SuDeclar.NoBLp)
+            Assert.Equal(36, SuDeclar.NoBLline)
         Finally
             f.Close()
         End Try

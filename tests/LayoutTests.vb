@@ -16,6 +16,7 @@ Public Class LayoutTests
                 Assert.Same(f.ContainerSu, c.Parent)
                 AssertInside(f, c)
             Next
+            AssertInside(f, f.GBStructurePlot)
             f.ProjectionCheck9.Checked = True
             Application.DoEvents()
             For Each c As Control In {f.NetPlotMake, f.GroupTest, f.SmallFig, f.SmallFigF}

@@ -136,6 +136,21 @@ Public Class MakeQuizTests
     End Sub
 
     <Fact>
+    Public Sub AddingToAFullSheetGivesTheProgramsMessage()
+        Dim f = TestForm.Open()
+        Try
+            f.ProjectionCheck9.Checked = True
+            SuDeclar.pTest已有題數 = 99
+            f.VTest題號.Maximum = 99
+            f.VTest題號.Value = 1
+            Assert.Equal("題數最多99,不能再增加了", TestForm.MessageOf(AddressOf f.PtestFile增題.PerformClick))
+            Assert.Equal(99, SuDeclar.pTest已有題數)
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OneFoldExampleLeavesTheMarkSlotsUsable()
         Dim f = TestForm.Open()
         Try

@@ -8,21 +8,6 @@ Public Class NotesTests
         TestForm.CallPrivate(f, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
     End Sub
 
-    ''' <summary>The pixels of rows y0 to y1 - 1 of the form's buffer, as the sheet was drawn there.</summary>
-    Private Shared Function Pixels(ByVal f As Form1, ByVal y0 As Integer, ByVal y1 As Integer) As Byte()
-        Using b As New Bitmap(f.ClientSize.Width, f.ClientSize.Height, Imaging.PixelFormat.Format32bppArgb)
-            Using g = Graphics.FromImage(b)
-                g.Clear(Color.White)
-                SuDeclar.myBuffer.Render(g)
-            End Using
-            Dim d = b.LockBits(New Rectangle(0, y0, b.Width, Math.Min(y1, b.Height) - y0), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
-            Dim px(d.Stride * d.Height - 1) As Byte
-            Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
-            b.UnlockBits(d)
-            Return px
-        End Using
-    End Function
-
     Private Shared Function OpenNotes() As Form1
         Dim f = TestForm.Open()
         f.PlotMode1.Checked = True
@@ -36,18 +21,26 @@ Public Class NotesTests
         f.Close()
     End Sub
 
+    ''' <summary>Each sheet is drawn above the caption grid; those of Form1.55.vb (3 and up) also leave
+    ''' the Crystal Form box, shown at the start, and the control column (x from 870) white.</summary>
     <Fact>
     Public Sub EachCaptionShowsItsSheetAboveTheGrid()
         Dim f = OpenNotes()
         Try
             Hover(f, -1)
-            Dim grid = Pixels(f, 640, 749)
-            Assert.True(Pixels(f, 0, 640).All(Function(p) p = 255), "an empty page above the captions")
+            Dim grid = TestForm.Pixels(f, 640, 749), box = f.StereoPolyhedron.Bounds, w = f.ClientSize.Width
+            Assert.True(TestForm.Pixels(f, 0, 640).All(Function(p) p = 255), "an empty page above the captions")
             Assert.Contains(grid, Function(p) p <> 255)
+            Assert.True(f.StereoPolyhedron.Visible)
             For Each n In Sheets
                 Hover(f, n)
-                Assert.True(Pixels(f, 0, 640).Any(Function(p) p <> 255), "sheet " & n & " is drawn")
-                Assert.True(grid.SequenceEqual(Pixels(f, 640, 749)), "sheet " & n & " keeps off the caption grid")
+                Dim px = TestForm.Pixels(f, 0, 640)
+                Assert.True(px.Any(Function(p) p <> 255), "sheet " & n & " is drawn")
+                Assert.True(grid.SequenceEqual(TestForm.Pixels(f, 640, 749)), "sheet " & n & " keeps off the caption grid")
+                For i = 0 To If(n < 3, -1, px.Length - 1)
+                    Dim x = (i \ 4) Mod w, y = i \ 4 \ w
+                    If x >= 870 Or box.Contains(x, y) Then Assert.True(px(i) = 255, "sheet " & n & " at " & x & ", " & y)
+                Next
             Next
         Finally
             CloseNotes(f)
@@ -59,13 +52,13 @@ Public Class NotesTests
         Dim f = OpenNotes()
         Try
             Hover(f, 4)
-            Dim sheet = Pixels(f, 0, 640)
+            Dim sheet = TestForm.Pixels(f, 0, 640)
             For i = 1 To 48
                 Dim name = SuDeclar.NameOfForm(i)
                 SuDeclar.NameOfForm(i) = "X"
                 Hover(f, 4)
                 SuDeclar.NameOfForm(i) = name
-                Assert.False(sheet.SequenceEqual(Pixels(f, 0, 640)), "form " & i & " is on the sheet")
+                Assert.False(sheet.SequenceEqual(TestForm.Pixels(f, 0, 640)), "form " & i & " is on the sheet")
             Next
         Finally
             CloseNotes(f)

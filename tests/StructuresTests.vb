@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class StructuresTests
     ''' <summary>Chooses the structure in the C-Structure list and presses Enter.</summary>
     Private Shared Sub EnterStructure(ByVal f As Form1, ByVal name As String)
@@ -54,6 +52,20 @@ Public Class StructuresTests
                 Assert.True(HasAtom("S", t(0), t(1), t(2)), "S " & String.Join(" ", t))
             Next
             Assert.True(HasDistance(5.409 * Math.Sqrt(3) / 4))
+
+            ' PlotAtom at AtomScale 100: each ball's radius is its bond-end trim, Zn's 0.61 cell
+            ' units, times PlotScale in pixels, so the outlines change
+            ' more than r bytes a ball.
+            f.SAttribute1.Checked = True : f.SAttribute2.Checked = False
+            f.HScroll3.Value = 0
+            TestForm.CallPrivate(f, "AllPlot")
+            Dim dots = TestForm.Pixels(f, 0, f.ClientSize.Height)
+            f.HScroll3.Value = 100
+            TestForm.CallPrivate(f, "AllPlot")
+            Dim balls = TestForm.Pixels(f, 0, f.ClientSize.Height)
+            Dim atoms = Enumerable.Range(1, SuDeclar.NoFp).Count(Function(i) SuDeclar.AttriFp(i, 0) < 0)
+            Dim r = 0.61 * f.HScrollScale.Value
+            Assert.True(Enumerable.Range(0, dots.Length).Count(Function(i) dots(i) <> balls(i)) > atoms * r, "balls of radius " & r)
         Finally
             f.Close()
         End Try
@@ -99,25 +111,10 @@ Public Class StructuresTests
     <Fact>
     Public Sub UnknownElementGivesTheProgramsMessage()
         Dim f = TestForm.Open()
-        Dim message As String = Nothing
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each o As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If o IsNot f Then
-                                       Dim fi = o.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
-                                       If fi IsNot Nothing Then message = fi.GetValue(o)
-                                       o.Close()
-                                   End If
-                               Next
-                           End Sub
         Try
             SuDeclar.cryAtom(6, 2, 1) = "Xx"
-            t.Start()
-            EnterStructure(f, "Wurtzite")
-            t.Stop()
-            Assert.Equal("Xx's raius is zero ?", message)
+            Assert.Equal("Xx's raius is zero ?", TestForm.MessageOf(Sub() EnterStructure(f, "Wurtzite")))
         Finally
-            t.Stop()
             SuDeclar.cryAtom(6, 2, 1) = "S"
             f.Close()
         End Try

@@ -35,6 +35,40 @@ Public Module TestForm
         Throw New ArgumentException(start & " is not in " & list.Name)
     End Sub
 
+    ''' <summary>The pixels (4 bytes each) of rows y0 to y1 - 1 of the form's buffer, as the program drew them.</summary>
+    Public Function Pixels(ByVal f As Form1, ByVal y0 As Integer, ByVal y1 As Integer) As Byte()
+        Using b As New Bitmap(f.ClientSize.Width, f.ClientSize.Height, Imaging.PixelFormat.Format32bppArgb)
+            Using g = Graphics.FromImage(b)
+                g.Clear(Color.White)
+                SuDeclar.myBuffer.Render(g)
+            End Using
+            Dim d = b.LockBits(New Rectangle(0, y0, b.Width, Math.Min(y1, b.Height) - y0), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+            Dim px(d.Stride * d.Height - 1) As Byte
+            Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
+            b.UnlockBits(d)
+            Return px
+        End Using
+    End Function
+
+    ''' <summary>Runs the action, closes the message boxes it opens and returns the text of the last one.</summary>
+    Public Function MessageOf(ByVal action As Action) As String
+        Dim message As String = Nothing
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each o As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   Dim fi = o.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+                                   If fi IsNot Nothing Then message = fi.GetValue(o) : o.Close()
+                               Next
+                           End Sub
+        Try
+            t.Start()
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return message
+    End Function
+
     ''' <summary>Chooses a crystal system, a point group and a Miller index, as a user clicks them.</summary>
     Public Sub ChooseForm(ByVal f As Form1, ByVal system As String, ByVal group As String, ByVal miller As String)
         Pick(f.ListBL, system)
