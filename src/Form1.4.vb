@@ -178,8 +178,9 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub All控制盤初始設定原始設定()
         ' The column and the panels below are placed in the designer's pixels (6×12 font); where the font measures larger (Mono) they were scaled up (the column past 154×740), so scale them back.
+        ' GBStructurePlot keeps its scale, or its taller labels would cover its scroll bars; it is placed under GB晶體結構.
         For Each c As Control In Me.Controls
-            c.Scale(New SizeF(6 / Me.CurrentAutoScaleDimensions.Width, 12 / Me.CurrentAutoScaleDimensions.Height))
+            If c IsNot GBStructurePlot Then c.Scale(New SizeF(6 / Me.CurrentAutoScaleDimensions.Width, 12 / Me.CurrentAutoScaleDimensions.Height))
         Next
         SuDeclar.PicOutWidth = 870
         SuDeclar.PicOutHeight = 740
@@ -194,6 +195,7 @@ Partial Public Class Form1
         GBOneStep.Top = 0 : GBOneStep.Left = 0 : GBOneStep.Visible = False
         GBAxisAbc.Top = 0 : GBAxisAbc.Left = ContainerSu.Left - GBAxisAbc.Width
         GB晶體結構.Top = GBAxisAbc.Top + GBAxisAbc.Height : GB晶體結構.Left = ContainerSu.Left - GB晶體結構.Width
+        GBStructurePlot.Top = GB晶體結構.Top + GB晶體結構.Height : GBStructurePlot.Left = ContainerSu.Left - GBStructurePlot.Width
         GBGeneralPosition.Top = 0 : GBGeneralPosition.Left = 0
         GBMotifType.Top = 0 : GBMotifType.Left = GBGeneralPosition.Left + GBGeneralPosition.Width
         GBGeneralPosition.Visible = False : GBMotifType.Visible = False
