@@ -159,8 +159,8 @@ Partial Public Class Form1
         Dim ja, jn As Int32
         ' A non-positive first attribute marks an atom. Its negated value, scaled by
         ' HScroll3.Value / 10000, is the radius in cell units, as the bond ends are trimmed, and
-        ' PlotScale turns it into pixels. Example: -500 with the scroll at 2000 and PlotScale 40
-        ' gives 0.1 units, 4 pixels.
+        ' PlotScale turns it into pixels. Example: Zn's -61 with the scroll at 100 and PlotScale 40
+        ' gives 0.61 units, 24.4 pixels.
         If AttriFp(iline, 0) <= 0 Then
             penSet = New Pen(Color.FromArgb(255, 220, 220, 220), 1)
             Call PlotCircle(xYzP(iline, 1, 1), xYzP(iline, 1, 2), -AttriFp(iline, 0) * HScroll3.Value / 10000 * PlotScale)
