@@ -37,9 +37,9 @@ Public Class NotesTests
                 Dim px = TestForm.Pixels(f, 0, 640)
                 Assert.True(px.Any(Function(p) p <> 255), "sheet " & n & " is drawn")
                 Assert.True(grid.SequenceEqual(TestForm.Pixels(f, 640, 749)), "sheet " & n & " keeps off the caption grid")
-                For i = 0 To If(n < 3, -1, px.Length - 1)
+                For i = 0 To px.Length - 1
                     Dim x = (i \ 4) Mod w, y = i \ 4 \ w
-                    If x >= 870 Or box.Contains(x, y) Then Assert.True(px(i) = 255, "sheet " & n & " at " & x & ", " & y)
+                    If n >= 3 And (x >= 870 Or box.Contains(x, y)) Then Assert.True(px(i) = 255, "sheet " & n & " at " & x & ", " & y)
                 Next
             Next
         Finally
