@@ -389,7 +389,7 @@ Partial Public Class Form1
         uu = b0 + b1 : vv = az0 + ax0
         Dim w1 As Single
         NORM(ax1, ax2, 0, w1, az1, a3)
-        ' Both directions are worked out once here and reused by the second set.
+        ' Both directions are worked out here for the first set. The second set works out its own.
         NORM(uu, vv, 0, u1, v1, a3)
         Dim ww1 As Single, ww2 As Single, vv1 As Single, vv2 As Single
         Dim z22 As Single, z11 As Single
@@ -429,10 +429,14 @@ Partial Public Class Form1
         cxx1 = u + ww2 : cyy1 = v + z11
         PlotArrow(Lc3, cxx1, cyy1, cx0, cxx0, cyy0, cy0)
 
-        ' Only the pen changes for the second code. Positions and height b00 still come from the
-        ' first code's lattice.
+        ' The second code brings a new pen and height, so the lattice is worked out again.
         HeithColorGetForNotes(xv, Fc, iR, iG, iB, ev)
         HeightColorPenSet(Fc, iB)
+        LatticeCoordinate(1, 0, ev, 0, 1, ev, a0, z0, b00, a1, z1, b10)
+        NORM(a0, z0, b00, b0, az0, a)
+        NORM(a1, z1, b10, b1, ax0, a2)
+        uu = b0 + b1 : vv = az0 + ax0
+        NORM(uu, vv, 0, u1, v1, a3)
         Dim vv1B As Single, vv2B As Single
         If kpos = "1" Then
             vv1 = u1 * d1 : vv2 = u1 * (d1 + wEE)
