@@ -457,6 +457,7 @@ Partial Public Class Form1
                     yp = y0
                     '------------------------------------------------
                     '±½§J
+                    z0 = Osymbol : zp = Ssymbol
                     If sindex = "R2bC4eH0/1" Or sindex = "R2*C4eH0/1" Or sindex = "R21*C4eH0/1" Then
                         z0 = 0 : zp = 0
                         PointColor = "0/1"
@@ -493,6 +494,7 @@ Partial Public Class Form1
                     yp = y0
                     '-----------------------------------------------
                     '±½§J
+                    z0 = Osymbol : zp = Ssymbol
                     If sindex = "R2*C5eH0/1" Or sindex = "R21*C5eH0/1" Then
                         z0 = 0 : zp = 0
                         PointColor = "0/1" ' ½Ä¦â
@@ -525,10 +527,7 @@ Partial Public Class Form1
                     End Select
                     xp = x0
                     yp = y0
-                    LatticeCoordinate(x0, y0, z0, _
-                                      xp, yp, zp, _
-                                      x, y, z, _
-                                      x1, y1, z1)
+                    z0 = Osymbol : zp = Ssymbol
                     '--------------------------------
                     '±½§J
                     If sindex = "R2*C5H0/1" Then
@@ -536,6 +535,10 @@ Partial Public Class Form1
                         PointColor = "0/1" ' ½Ä¦â
                     End If
                     '--------------------------------
+                    LatticeCoordinate(x0, y0, z0, _
+                                      xp, yp, zp, _
+                                      x, y, z, _
+                                      x1, y1, z1)
                     Select Case sindex
                         Case "R2C5"
                             If OSCheck3D() = True Then OSsymbolPlot("N2", x, y, z, x1, y1, z1)
