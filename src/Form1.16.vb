@@ -114,7 +114,6 @@ Partial Public Class Form1
                             If OSCheck3D() Then OSsymbolPlot("N42", YZTCZ1, TMtY, YZTCZ2, I, TMtZ, TMtX)
                         Case "R43C5" ' R43C5為Z2 - (0 – 0 – 2) 74
                             If OSCheck3D() Then OSsymbolPlot("N43", YZTCZ1, TMtY, YZTCZ2, I, TMtZ, TMtX)
-                            If OSCheck3D() Then OSsymbolPlot("N42", YZTCZ1, TMtY, YZTCZ2, I, TMtZ, TMtX)
                         Case "R4BC5H0/1" ' R4BC5H0/1為Z2 - (0 – 0 – 2) 80
                             If OSCheck3D() Then OSsymbolPlot("N4b", YZTCZ1, TMtY, YZTCZ2, I, TMtZ, TMtX)
                         Case "R4*C5H0/1" ' R4BC5H0/1為Z2 - (0 – 0 – 2) 80
@@ -331,6 +330,8 @@ Partial Public Class Form1
             DisPlotData(DisPlotDataNo, 2) = Val(Lx3)
             DisPlotData(DisPlotDataNo, 3) = 2
             DisPlotData(DisPlotDataNo, 4) = 0
+        Else
+            DisPlotDataNo = DisPlotDataNo - 1
         End If
         ' Distances that match a cell edge cspA, cspB or cspC within 0.0001 get extra rows in
         ' colour 7. These rows come after the parsed ones, so a distance can end up listed twice
@@ -454,8 +455,9 @@ Partial Public Class Form1
                      (線(點2, 3) - 線(點1, 3)) ^ 2)
 
         ' AAA is a signed offset along the line from 點1, measured in the same units as 線. Example:
-        ' AttriFp(點1, 0) = 0.4 and HScroll3.Value = 5000 give AAA = -0.4 * 5000 / 10000 = -0.2, so
-        ' the point lies 0.2 from 點1 on the side away from 點2.
+        ' an atom's AttriFp(點1, 0) is its radius code negated, Zn's -61 with HScroll3.Value = 100
+        ' gives AAA = 61 * 100 / 10000 = 0.61, the drawn ball's radius, so the point lies on the
+        ' ball's surface, 0.61 from 點1 toward 點2.
         AAA = -AttriFp(點1, 0) * HScroll3.Value / 10000
         Bx = 線(點1, 1) + (AAA) / LINEL * (線(點2, 1) - 線(點1, 1))
         By = 線(點1, 2) + (AAA) / LINEL * (線(點2, 2) - 線(點1, 2))
