@@ -97,7 +97,7 @@ Partial Public Class Form1
         ChangeCoordinate(Cos((30 - aTheda) * Deg2pi), Sin((30 - aTheda) * Deg2pi), 0, xx(2), yy(2), zz2)
         DrawOneLineRGB(2, 2, 0, 190, 100, 100, "030", "Consolas")
         ChangeCoordinate(Cos((60 - aTheda) * Deg2pi), Sin((60 - aTheda) * Deg2pi), 0, xx(2), yy(2), zz2)
-        DrawOneLineRGB(2, 2, 0, 230, 100, 100, "060", "Consolas")
+        DrawOneLineRGB(2, 2, 0, 210, 100, 100, "060", "Consolas")
         ChangeCoordinate(Cos((90 - aTheda) * Deg2pi), Sin((90 - aTheda) * Deg2pi), 0, xx(2), yy(2), zz2)
         DrawOneLineRGB(2, 2, 0, 230, 100, 100, "090", "Consolas")
         ChangeCoordinate(Cos((120 - aTheda) * Deg2pi), Sin((120 - aTheda) * Deg2pi), 0, xx(2), yy(2), zz2)
@@ -218,9 +218,11 @@ Partial Public Class Form1
     ''' Builds the font family from the name given, instead of using the shared field.
     ''' </summary>
     Public Sub PlotString(ByVal ss As String, ByVal size As Integer, ByVal FontString As String, ByVal x As Single, ByVal y As Single)
-        Dim fontFamily As New FontFamily(FontString)
-        Dim strFont As New Font(fontFamily, size, FontStyle.Regular, GraphicsUnit.Pixel)
-        myBuffer.Graphics.DrawString(Trim(ss), strFont, BrushString, x * PlotScale, -y * PlotScale)
+        Using fontFamily As New FontFamily(FontString)
+            Using strFont As New Font(fontFamily, size, FontStyle.Regular, GraphicsUnit.Pixel)
+                myBuffer.Graphics.DrawString(Trim(ss), strFont, BrushString, x * PlotScale, -y * PlotScale)
+            End Using
+        End Using
     End Sub
 #End Region
 
