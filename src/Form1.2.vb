@@ -598,7 +598,7 @@ Partial Public Class Form1
         Me.OneStepSRotation74.Name = "OneStepSRotation74"
         Me.OneStepSRotation74.Size = New System.Drawing.Size(72, 20)
         Me.OneStepSRotation74.TabIndex = 95
-        Me.OneStepSRotation74.Text = "000-R+0+"
+        Me.OneStepSRotation74.Text = "000-R-0+"
         Me.OneStepSRotation74.UseVisualStyleBackColor = False
         '
         'OneStepSRotation73
