@@ -7,6 +7,8 @@ Imports System
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private stereoPGTarget As Graphics
+
     ''' <summary>
     ''' This is shared by all draggable panels. The panel under the cursor is placed at the cursor
     ''' position in form coordinates minus MovePoint, so it keeps that offset from the pointer.
@@ -152,9 +154,12 @@ Partial Public Class Form1
         If ProjectionCheck0.Checked = True Then
             StereoPG.Visible = True
             currentContextPG = BufferedGraphicsManager.Current
+            If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
+            If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
+            stereoPGTarget = StereoPG.CreateGraphics
             ' A buffer is allocated against the picture box's current Graphics. The drawing is
             ' done off-screen, then copied to the control in one step.
-            myBufferPG = currentContextPG.Allocate(StereoPG.CreateGraphics, StereoPG.DisplayRectangle)
+            myBufferPG = currentContextPG.Allocate(stereoPGTarget, StereoPG.DisplayRectangle)
             myBufferPG.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             myBufferPG.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
             myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))
@@ -163,7 +168,9 @@ Partial Public Class Form1
             ' Render() paints to the Graphics the buffer was allocated with. The next call paints
             ' again to a newly created Graphics of the same control.
             myBufferPG.Render()
-            myBufferPG.Render(StereoPG.CreateGraphics)
+            Using gPG As Graphics = StereoPG.CreateGraphics
+                myBufferPG.Render(gPG)
+            End Using
             StereoPG.Update()
         End If
     End Sub
