@@ -10,6 +10,8 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private symOpTargetGraphics As Graphics
+
     Private Sub MakeAxisABC()
         'MAKE基本向量a,b,c
         Dim Wn, W1, W2 As Single
@@ -354,8 +356,11 @@ a1:
         If ProjectionCheck5.Checked = False Then Exit Sub
 
         currentContextSymOp = Drawing.BufferedGraphicsManager.Current
+        If myBufferSymOp IsNot Nothing Then myBufferSymOp.Dispose()
+        If symOpTargetGraphics IsNot Nothing Then symOpTargetGraphics.Dispose()
+        symOpTargetGraphics = MillerSymOp.CreateGraphics
 
-        myBufferSymOp = currentContextSymOp.Allocate(MillerSymOp.CreateGraphics, MillerSymOp.DisplayRectangle)
+        myBufferSymOp = currentContextSymOp.Allocate(symOpTargetGraphics, MillerSymOp.DisplayRectangle)
         myBufferSymOp.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         myBufferSymOp.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
         myBufferSymOp.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))
@@ -399,7 +404,9 @@ a1:
         Call PlotStringScaleSymOp("Consolas", NameForm, 12, 2, 2, 1, 255, 0, 0, 0)
 
         myBufferSymOp.Render()
-        myBufferSymOp.Render(MillerSymOp.CreateGraphics)
+        Using symOpGraphics As Graphics = MillerSymOp.CreateGraphics
+            myBufferSymOp.Render(symOpGraphics)
+        End Using
         MillerSymOp.Update()
     End Sub
 
