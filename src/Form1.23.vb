@@ -5,6 +5,8 @@ Imports System.Xml.Serialization
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private targetGraphicsMI As Graphics
+
     ''' <summary>
     ''' Renders the stereographic plot of plane poles for the selected Miller index into an
     ''' off-screen buffer, then copies it to the picture box.
@@ -19,8 +21,11 @@ Partial Public Class Form1
         If Me.ProjectionCheck1.Checked = False Then
             Exit Sub
         End If
+        If myBufferMI IsNot Nothing Then myBufferMI.Dispose()
+        If targetGraphicsMI IsNot Nothing Then targetGraphicsMI.Dispose()
         currentContextMI = BufferedGraphicsManager.Current
-        myBufferMI = currentContextMI.Allocate(StereoMiller.CreateGraphics(),
+        targetGraphicsMI = StereoMiller.CreateGraphics()
+        myBufferMI = currentContextMI.Allocate(targetGraphicsMI,
          StereoMiller.DisplayRectangle)
         myBufferMI.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 
@@ -76,7 +81,9 @@ Partial Public Class Form1
                                 FoC2, 12, 2.0F, 2.0F, 1.0F, 255, 0, 0, 0)
 
         myBufferMI.Render()
-        myBufferMI.Render(StereoMiller.CreateGraphics())
+        Using gMI As Graphics = StereoMiller.CreateGraphics()
+            myBufferMI.Render(gMI)
+        End Using
         StereoMiller.Update()
 
     End Sub
