@@ -249,7 +249,7 @@ Partial Public Class Form1
             xYz1(No1, 3, 3) = Normal定数a * 回転行列3x3(1, 3) + Normal定数b * 回転行列3x3(2, 3) + Normal定数c * 回転行列3x3(3, 3) + xYz1(No1, 2, 3)
             xYz1(No1, 4, 1) = xYz1(No1, 2, 1)
             xYz1(No1, 4, 2) = xYz1(No1, 2, 2)
-            xYz1(No1, 4, 2) = xYz1(No1, 2, 2)
+            xYz1(No1, 4, 3) = xYz1(No1, 2, 3)
             make一般轉軸(K1, K2, K3, -dはん径, 回転行列3x3)
             xYz1(No1, 5, 1) = Normal定数a * 回転行列3x3(1, 1) + Normal定数b * 回転行列3x3(2, 1) + Normal定数c * 回転行列3x3(3, 1) + xYz1(No1, 2, 1)
             xYz1(No1, 5, 2) = Normal定数a * 回転行列3x3(1, 2) + Normal定数b * 回転行列3x3(2, 2) + Normal定数c * 回転行列3x3(3, 2) + xYz1(No1, 2, 2)
