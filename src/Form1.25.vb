@@ -244,6 +244,7 @@ Partial Public Class Form1
     End Sub
     Private Sub DrawOneLineSP(ByVal Idata As Integer, ByVal iicolor As Integer, ByVal IDrawWidth As Integer, ByVal IDrawStyle As Integer)
 
+        If SuDeclar.penSet IsNot Nothing Then SuDeclar.penSet.Dispose()
         SuDeclar.penSet = New System.Drawing.Pen(SuDeclar.SuQBcolor(iicolor), IDrawWidth)
         Dim M As Integer
         ' Idata points give Idata - 1 segments, so Idata of 1 or less draws nothing.
@@ -269,7 +270,10 @@ Partial Public Class Form1
         currentContextPG = BufferedGraphicsManager.Current
         ' A new buffer is allocated on each call, sized to the current DisplayRectangle, and
         ' replaces myBufferPG.
-        myBufferPG = currentContextPG.Allocate(Me.StereoPG.CreateGraphics(), Me.StereoPG.DisplayRectangle)
+        If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
+        If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
+        stereoPGTarget = Me.StereoPG.CreateGraphics()
+        myBufferPG = currentContextPG.Allocate(stereoPGTarget, Me.StereoPG.DisplayRectangle)
 
         With myBufferPG.Graphics
             '品質を高くする
@@ -307,7 +311,9 @@ Partial Public Class Form1
         myBufferPG.Render() '連想配列バッファーをPBコントロールに描画
 
         ' This second render goes to a new Graphics of StereoPG, and Update paints it at once.
-        myBufferPG.Render(StereoPG.CreateGraphics())
+        Using renderTargetPG As System.Drawing.Graphics = StereoPG.CreateGraphics()
+            myBufferPG.Render(renderTargetPG)
+        End Using
         StereoPG.Update()
         '最小化後、ステレオ図元に戻るにはSTEREOはPB=-1 windows関数　不可
 
