@@ -235,6 +235,10 @@ Partial Public Class Form1
                     Call plotA鏡(0, 0, 1, 7, 1)
                     Brushset = New SolidBrush(SuQBcolor(0))
                     If PlotFlag = 0 Then Call PlotFillCirclePG(0, 0, rcm0)
+
+                    If PlotFlag = 1 Then Call PlotFillCircleMI(0, 0, rcm0)
+
+                    If PlotFlag = 2 Then Call PlotFillCircleSymOp(0, 0, rcm0)
                 End If
 
             Case "4/m"
@@ -243,7 +247,7 @@ Partial Public Class Form1
 
             Case "6/m"
                 Call plotA鏡(0, 0, 1, 10, 3)
-                Call plotA2346(0, "六角形", 0.0, 0.0, 1.0, "", 2, 1)
+                Call plotA2346(0, "六角形", 0.0, 0.0, 1.0, "", 6, 1)
 
             Case "222/m"
                 Call plotA鏡(0, 1, 0, 10, 3)
@@ -262,7 +266,6 @@ Partial Public Class Form1
             Case "422/m"
                 Call plotA鏡4(10, 3)
                 Call plotA鏡(0, 0, 1, 10, 3)
-                Call plotA鏡4(10, 3)
                 Call plotAc24(0)
                 Call plotAc24轉()
                 Call plotA2346(0, "四角形", 0.0, 0.0, 1.0, "z45", 2, 1)
