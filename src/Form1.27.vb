@@ -27,16 +27,19 @@ Partial Public Class Form1
             If (AttriF(iline, 0) = -100) Then
                 Select Case iicolor
                     Case 9 '實心
+                        If Brushset IsNot Nothing Then Brushset.Dispose()
                         Brushset = New SolidBrush(SuQBcolor(iicolor))
                         If PlotFlag = 1 Then PlotFillCircleMI(xx(1), yy(1), cir)
                         If PlotFlag = 2 Then PlotFillCircleSymOp(xx(1), yy(1), cir)
                         If PlotFlag = 0 Then PlotFillCirclePG(xx(1), yy(1), cir)
                     Case 0  '黑
+                        If Brushset IsNot Nothing Then Brushset.Dispose()
                         Brushset = New SolidBrush(SuQBcolor(iicolor))
                         If PlotFlag = 1 Then PlotFillCircleMI(xx(1), yy(1), cir)
                         If PlotFlag = 2 Then PlotFillCircleSymOp(xx(1), yy(1), cir)
                         If PlotFlag = 0 Then PlotFillCirclePG(xx(1), yy(1), cir)
                     Case 13 '空心
+                        If penSet IsNot Nothing Then penSet.Dispose()
                         penSet = New Pen(SuQBcolor(iicolor), 1)
                         ' Hollow markers use fixed radii, 0.05 here and 0.1 with a width-2 pen for
                         ' colour 2. Filled markers use cir = 0.03.
@@ -44,11 +47,13 @@ Partial Public Class Form1
                         If PlotFlag = 2 Then PlotCircleSymOp(xx(1), yy(1), 0.05)
                         If PlotFlag = 0 Then PlotCirclePG(xx(1), yy(1), 0.05)
                     Case 12 '實心紅
+                        If Brushset IsNot Nothing Then Brushset.Dispose()
                         Brushset = New SolidBrush(SuQBcolor(iicolor))
                         If PlotFlag = 1 Then PlotFillCircleMI(xx(1), yy(1), cir)
                         If PlotFlag = 2 Then PlotFillCircleSymOp(xx(1), yy(1), cir)
                         If PlotFlag = 0 Then PlotFillCirclePG(xx(1), yy(1), cir)
                     Case 2  '空心大
+                        If penSet IsNot Nothing Then penSet.Dispose()
                         penSet = New Pen(SuQBcolor(iicolor), 2)
                         If PlotFlag = 1 Then PlotCircleMI(xx(1), yy(1), 0.1)
                         If PlotFlag = 2 Then PlotCircleSymOp(xx(1), yy(1), 0.1)
@@ -61,9 +66,11 @@ Partial Public Class Form1
                 If PlotFlag = 0 Then '用Layer 回放現有動作時，有關多邊形時，多過一個不劃最後一個 PolygonCount(iline) 紀錄頂點數目
                     If AttriF(iline, 0) <= 0 Then
                         If AttriF(iline, 3) = 9 Then
+                            If Brushset IsNot Nothing Then Brushset.Dispose()
                             Brushset = New SolidBrush(SuQBcolor(9))
                             PlotFillCirclePG(xx(1), yy(1), cir)
                         Else
+                            If penSet IsNot Nothing Then penSet.Dispose()
                             penSet = New Pen(SuQBcolor(12), 2)
                             ' The radius is carried in AttriF(iline, 0) scaled by 240, so -24
                             ' gives radius 0.1 and -240 gives 1.
@@ -74,6 +81,7 @@ Partial Public Class Form1
                 End If
             End If
         End If
+        If penSet IsNot Nothing Then penSet.Dispose()
         penSet = New Pen(SuQBcolor(iicolor), IDrawWidth)
         ' Idata points give Idata - 1 segments, so Idata of 0 or 1 draws nothing.
         For j = 1 To Idata - 1
@@ -353,35 +361,51 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub MeUpdate()
         myBufferPG.Render()
-        myBufferPG.Render(StereoPG.CreateGraphics())
+        Using gPG As Graphics = StereoPG.CreateGraphics()
+            myBufferPG.Render(gPG)
+        End Using
         StereoPG.Update()
 
         myBufferMI.Render()
-        myBufferMI.Render(StereoMiller.CreateGraphics())
+        Using gMI As Graphics = StereoMiller.CreateGraphics()
+            myBufferMI.Render(gMI)
+        End Using
         StereoMiller.Update()
 
         myBufferSymOp.Render()
-        myBufferSymOp.Render(MillerSymOp.CreateGraphics())
+        Using gSymOp As Graphics = MillerSymOp.CreateGraphics()
+            myBufferSymOp.Render(gSymOp)
+        End Using
         MillerSymOp.Update()
 
         myBuffer3.Render()
-        myBuffer3.Render(StereoPolyhedron.CreateGraphics())
+        Using g3 As Graphics = StereoPolyhedron.CreateGraphics()
+            myBuffer3.Render(g3)
+        End Using
         StereoPolyhedron.Update()
 
         myBufferNet.Render() ' Net
-        myBufferNet.Render(NetPlot.CreateGraphics())
+        Using gNet As Graphics = NetPlot.CreateGraphics()
+            myBufferNet.Render(gNet)
+        End Using
         NetPlot.Update()
 
         myBufferMake.Render()
-        myBufferMake.Render(NetPlotMake.CreateGraphics())
+        Using gMake As Graphics = NetPlotMake.CreateGraphics()
+            myBufferMake.Render(gMake)
+        End Using
         NetPlotMake.Update()
 
         myBufferTest.Render()
-        myBufferTest.Render(Ptest.CreateGraphics())
+        Using gTest As Graphics = Ptest.CreateGraphics()
+            myBufferTest.Render(gTest)
+        End Using
         Ptest.Update()
 
         myBuffer.Render()
-        myBuffer.Render(Me.CreateGraphics())
+        Using gMe As Graphics = Me.CreateGraphics()
+            myBuffer.Render(gMe)
+        End Using
         Me.Update()
     End Sub
 
