@@ -188,7 +188,10 @@ Partial Public Class Form1
             If ProjectionCheck0.Checked = True Then
                 StereoPG.Visible = True
                 currentContextPG = BufferedGraphicsManager.Current
-                myBufferPG = currentContextPG.Allocate(StereoPG.CreateGraphics(), StereoPG.DisplayRectangle)
+                If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
+                If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
+                stereoPGTarget = StereoPG.CreateGraphics()
+                myBufferPG = currentContextPG.Allocate(stereoPGTarget, StereoPG.DisplayRectangle)
                 myBufferPG.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferPG.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 192))
@@ -199,7 +202,9 @@ Partial Public Class Form1
                 ' Render() draws to the Graphics the buffer was allocated with. The second call
                 ' also draws to a newly created Graphics of the control.
                 myBufferPG.Render()
-                myBufferPG.Render(StereoPG.CreateGraphics)
+                Using gPG As Graphics = StereoPG.CreateGraphics
+                    myBufferPG.Render(gPG)
+                End Using
                 StereoPG.Update()
                 ' Once a form is chosen the PG writers draw nothing, so the point group is drawn
                 ' as at its own choice.
@@ -320,7 +325,10 @@ Partial Public Class Form1
                 NetPlot.BackColor = Color.White
                 NetPlot.Visible = True
                 currentContextNet = BufferedGraphicsManager.Current
-                myBufferNet = currentContextNet.Allocate(NetPlot.CreateGraphics(), NetPlot.DisplayRectangle)
+                If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
+                If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
+                netPlotTargetGraphics = NetPlot.CreateGraphics()
+                myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 
