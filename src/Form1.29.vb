@@ -198,6 +198,7 @@ Partial Public Class Form1
                         End Select
                     End If
 
+                    If penSet IsNot Nothing Then penSet.Dispose()
                     penSet = New Pen(SuQBcolor(iicolor), 1)
                     penSet.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDotDot
                     ' Draws jpoint(j) - 1 segments, from h to h + 1. No segment from the last
@@ -244,9 +245,11 @@ Partial Public Class Form1
                 End Select
             End If
 
+            If penSet IsNot Nothing Then penSet.Dispose()
             penSet = New Pen(SuQBcolor(iicolor), 2)
             penSet.DashStyle = System.Drawing.Drawing2D.DashStyle.Solid
             ' Same color as the pen, fully opaque.
+            If Brushset IsNot Nothing Then Brushset.Dispose()
             Brushset = New SolidBrush(Color.FromArgb(255, SuQBcolor(iicolor).R, SuQBcolor(iicolor).G, SuQBcolor(iicolor).B))
             For h = 1 To jpoint(j) - 1
                 PlotLine3(xYzP(j, h, 1), xYzP(j, h, 2), xYzP(j, h + 1, 1), xYzP(j, h + 1, 2))
