@@ -295,7 +295,7 @@ Partial Public Class Form1
 
                         For n = 1 To 3 Step 1
                             If PtestFile填滿.Checked = False Then
-                                PlotLine3(x(n - 1), y(n - 1), x(n), y(n))
+                                PlotLine3(SuDeclar.xx(n - 1), SuDeclar.yy(n - 1), SuDeclar.xx(n), SuDeclar.yy(n))
                             End If
                         Next
 
@@ -374,7 +374,7 @@ Partial Public Class Form1
 
                         ' The outer arc runs at the full edge length, starting from point 1. The
                         ' inner arc runs at half that length, starting at point 32 and stepping
-                        ' back by -3 degrees.
+                        ' back by -3 degrees for 30 steps, ending on point 0.
                         x(0) = px / 2
                         y(0) = py / 2
                         z(0) = pz / 2
@@ -389,11 +389,11 @@ Partial Public Class Form1
                         y(32) = y(31) / 2
                         z(32) = z(31) / 2
                         SuSubFun.make一般轉軸(0, 0, 1, -3, Rt)
-                        For n = 33 To 64 Step 1
+                        For n = 33 To 62 Step 1
                             SuSubFun.ChangeCoordinateB(x(n - 1), y(n - 1), z(n - 1), x(n), y(n), z(n), Rt)
                         Next n
 
-                        For k = 0 To 64 Step 1
+                        For k = 0 To 62 Step 1
                             SuDeclar.xx(k + 1) = x(k) + SuDeclar.Four(pnumber, 1)
                             SuDeclar.yy(k + 1) = y(k) + SuDeclar.Four(pnumber, 2)
 
@@ -402,7 +402,7 @@ Partial Public Class Form1
                             z(k) = z(k) + SuDeclar.Four(pnumber, 3)
                         Next k
 
-                        For n = 1 To 64 Step 1
+                        For n = 1 To 62 Step 1
                             If PtestFile填滿.Checked = False Then
                                 PlotLine3(x(n - 1), y(n - 1), x(n), y(n))
                             End If
@@ -410,7 +410,7 @@ Partial Public Class Form1
                         Next
 
                         If PtestFile填滿.Checked = True Then
-                            PlotFillPolygon3F(64)
+                            PlotFillPolygon3F(62)
                         End If
 
                 End Select
