@@ -14,6 +14,8 @@ Imports System.Windows.Forms
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private stereoTarget3 As Graphics
+
 
     Private Sub PlotAxisStereoPolyhedronTrans(ByVal id As Integer)
         Dim PlotAxisName As String = ""
@@ -104,6 +106,7 @@ Partial Public Class Form1
     Private Sub DrawOneLineStereoPolyhedron(ByVal Idata As Integer, ByVal IDrawWidthwei As Integer, ByVal IDrawStylewei As Integer, ByVal rr As Integer, ByVal gg As Integer, ByVal bb As Integer, ByVal cString As String)
 
 
+        If penSet IsNot Nothing Then penSet.Dispose()
         penSet = New Pen(Color.FromArgb(255, rr, gg, bb), IDrawWidthwei)
 
         For t1 As Integer = 1 To Idata - 1
@@ -156,7 +159,10 @@ Partial Public Class Form1
         End If
 
         currentContext3 = BufferedGraphicsManager.Current
-        myBuffer3 = currentContext3.Allocate(Me.StereoPolyhedron.CreateGraphics(), Me.StereoPolyhedron.DisplayRectangle)
+        If myBuffer3 IsNot Nothing Then myBuffer3.Dispose()
+        If stereoTarget3 IsNot Nothing Then stereoTarget3.Dispose()
+        stereoTarget3 = Me.StereoPolyhedron.CreateGraphics()
+        myBuffer3 = currentContext3.Allocate(stereoTarget3, Me.StereoPolyhedron.DisplayRectangle)
 
         myBuffer3.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         myBuffer3.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
