@@ -677,7 +677,7 @@ Partial Public Class Form1
                     ss = ss & SoFindNum3("x", k1, k2)
                 Else
                     If k02 = 0 Then
-                        ss = ss + SoFindNum2String(qq2(3) - qq1(3, 1) * qq2(2))
+                        ss = ss + SoFindNum2String(qq2(3) - qq1(3, 2) * (qq2(2) - qq1(2, 1) * qq2(1)))
                     Else
                         ss = ss & SoFindNum3("y", qq1(3, 2), qq2(3))
                     End If
