@@ -178,7 +178,7 @@ Partial Public Class Form1
                 ws2 = SoFindNum2String(Wg(2))
                 ws3 = SoFindNum2String(Wg(3))
                 ' These tests run in order, and later ones override earlier ones. Three non-zero
-                ' parts become g even after n, and any 1/4 or 3/4 part gives d. SoFindNum2String
+                ' parts other than all 1/2 become g, and any 1/4 or 3/4 part gives d. SoFindNum2String
                 ' returns "0" for 1 as well, so a whole-cell component counts as zero.
                 If ws1 = "1/2" And ws2 = "0" And ws3 = "0" Then NNNString = "a"
                 If ws1 = "0" And ws2 = "1/2" And ws3 = "0" Then NNNString = "b"
@@ -198,7 +198,7 @@ Partial Public Class Form1
                     If Mid(G2String, 1, 1) = Mid(G2String, 3, 1) Then NNNString = "g"
                 End If
                 If ws1 = "1/2" And ws2 = "1/2" And ws3 = "1/2" Then NNNString = "n"
-                If ws1 <> "0" And ws2 <> "0" And ws3 <> "0" Then NNNString = "g"
+                If ws1 <> "0" And ws2 <> "0" And ws3 <> "0" And Not (ws1 = "1/2" And ws2 = "1/2" And ws3 = "1/2") Then NNNString = "g"
                 If ws1 = "1/4" Or ws1 = "3/4" Then NNNString = "d"
                 If ws2 = "1/4" Or ws2 = "3/4" Then NNNString = "d"
                 If ws3 = "1/4" Or ws3 = "3/4" Then NNNString = "d"
