@@ -62,32 +62,32 @@ Partial Public Class Form1
                             ' This shifts down by enough whole cells to land inside the window.
                             ' For example, with a length of 8 and an upper bound of 9, z=26 gives
                             ' Int(17/8)+1=3, so z becomes 26-24=2.
-                            NoRate = CInt(Int((xYz2(Jj, I, 3) - z1maxi) / z1max) + 1)
+                            NoRate = CInt(Int((z1 - z1maxi) / z1max) + 1)
                             xYz2(Jj, I, 3) = xYz2(Jj, I, 3) - z1max * NoRate
                         End If
                         If z1 < z1min Then
-                            NoRate = CInt(Int((z1min - xYz2(Jj, I, 3)) / z1max) + 1)
+                            NoRate = CInt(Int((z1min - z1) / z1max) + 1)
                             xYz2(Jj, I, 3) = xYz2(Jj, I, 3) + z1max * NoRate
                         End If
 
                         If x1 > x1maxi Then
-                            NoRate = CInt(Int(xYz2(Jj, I, 1) / x1max))
+                            NoRate = CInt(Int(x1 / x1max))
                             xYz2(Jj, I, 1) = xYz2(Jj, I, 1) - x1max * NoRate
                         End If
                         If x1 < x1min Then
                             ' Int rounds down, so a negative x gives a negative count and the
                             ' subtraction adds cells. For example, x=-3 with a length of 8 gives a
                             ' count of -1, so x becomes 5.
-                            NoRate = CInt(Int(xYz2(Jj, I, 1) / x1max))
+                            NoRate = CInt(Int(x1 / x1max))
                             xYz2(Jj, I, 1) = xYz2(Jj, I, 1) - x1max * NoRate
                         End If
 
                         If y1 > y1maxi Then
-                            NoRate = CInt(Int(xYz2(Jj, I, 2) / y1max))
+                            NoRate = CInt(Int(y1 / y1max))
                             xYz2(Jj, I, 2) = xYz2(Jj, I, 2) - y1max * NoRate
                         End If
                         If y1 < y1min Then
-                            NoRate = CInt(Int(xYz2(Jj, I, 2) / y1max))
+                            NoRate = CInt(Int(y1 / y1max))
                             xYz2(Jj, I, 2) = xYz2(Jj, I, 2) - y1max * NoRate
                         End If
                     Next
@@ -151,18 +151,18 @@ Partial Public Class Form1
                     z1 = xYz2(Jj, 1, 3) : x1 = xYz2(Jj, 1, 1) : y1 = xYz2(Jj, 1, 2)
                     For I = 1 To Attri2(Jj, 1)
                         If z1 > z1maxi Then
-                            Rate = Int(xYz2(Jj, I, 3) / z1max)
+                            Rate = Int(z1 / z1max)
                             xYz2(Jj, I, 3) = xYz2(Jj, I, 3) - z1max * Rate
                         End If
                         If z1 < z1min Then
-                            Rate = Int(xYz2(Jj, I, 3) / z1max)
+                            Rate = Int(z1 / z1max)
                             xYz2(Jj, I, 3) = xYz2(Jj, I, 3) - z1max * Rate
                         End If
                         ' Points are wrapped in x and y only when YN晶體結構 is 1. Otherwise only z is
                         ' wrapped.
                         If YN晶體結構 = 1 Then
                             '如果類MOORE
-                            RateY = xYz2(Jj, I, 1) * tanLorderel(30)
+                            RateY = x1 * tanLorderel(30)
                             ' The y window shifts with x, so its edges run slanted rather than
                             ' parallel to the x axis. The 0.001 tolerance below keeps points lying
                             ' on the upper edge from being wrapped by rounding.
