@@ -5,7 +5,7 @@ Partial Public Class Form1
         Dim strTempr As String
         Dim disTxt As String = ""
         Dim distance, disTemp As Single
-        Dim dis, dx1x2, dy1y2, dz1z2, dx34, dy34, dz34 As Integer
+        Dim dis, dx1x2, dy1y2, dz1z2, dx34, dy34, dz34 As Single
         Dim D1, D2, D3, D4 As Integer
         Dim ii, jj, kk As Integer
 
@@ -71,13 +71,13 @@ Partial Public Class Form1
                             End If
 
                         ElseIf Math.Abs(dx1x2) < disCom And Math.Abs(dx34) < disCom And Math.Abs(dy34) > disCom And Math.Abs(dz34) > disCom Then
-                            If Math.Abs(dy34 / dy1y2 - dz34 / dz1z2) < disCom And Math.Abs(dz34 / dz1z2) > 0 And Math.Abs(dz34 / dz1z2) < 1 Then GoTo 101
+                            If Math.Abs(dy34 / dy1y2 - dz34 / dz1z2) < disCom And dz34 / dz1z2 > 0 And dz34 / dz1z2 < 1 Then GoTo 101
 
                         ElseIf Math.Abs(dy1y2) < disCom And Math.Abs(dy34) < disCom And Math.Abs(dx34) > disCom And Math.Abs(dz34) > disCom Then
-                            If Math.Abs(dx34 / dx1x2 - dz34 / dz1z2) < disCom And Math.Abs(dz34 / dz1z2) > 0 And Math.Abs(dz34 / dz1z2) < 1 Then GoTo 101
+                            If Math.Abs(dx34 / dx1x2 - dz34 / dz1z2) < disCom And dz34 / dz1z2 > 0 And dz34 / dz1z2 < 1 Then GoTo 101
 
                         ElseIf Math.Abs(dz1z2) < disCom And Math.Abs(dz34) < disCom And Math.Abs(dy34) > disCom And Math.Abs(dx34) > disCom Then
-                            If Math.Abs(dy34 / dy1y2 - dx34 / dx1x2) < disCom And Math.Abs(dx34 / dx1x2) > 1 And Math.Abs(dx34 / dx1x2) < 1 Then GoTo 101
+                            If Math.Abs(dy34 / dy1y2 - dx34 / dx1x2) < disCom And dx34 / dx1x2 > 0 And dx34 / dx1x2 < 1 Then GoTo 101
                         Else
 
                         End If
@@ -90,7 +90,7 @@ Partial Public Class Form1
                                 ' kk is between ii and jj only when the x, y and z offset ratios
                                 ' agree within disCom, so that kk sits on the joining line.
                                 If Math.Abs(dy34 / dy1y2 - dz34 / dz1z2) < disCom Then
-                                    If Math.Abs(dx34 / dx1x2 - dz34 / dz1z2) < disCom And Math.Abs(dz34 / dz1z2) < 1 Then GoTo 101
+                                    If Math.Abs(dx34 / dx1x2 - dz34 / dz1z2) < disCom And dz34 / dz1z2 > 0 And dz34 / dz1z2 < 1 Then GoTo 101
                                 End If
                             End If
                         End If
