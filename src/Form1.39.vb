@@ -90,7 +90,7 @@ Partial Public Class Form1
         Dim str1 As String
         str1 = Trim(ss)
         If (str1 = "x") Or (str1 = "X") Or (str1 = "y") Or (str1 = "Y") Or (str1 = "z") Or (str1 = "Z") Then
-            SoFindNum = ss
+            SoFindNum = str1
         ElseIf (str1 = "-x") Then
             SoFindNum = "X"
         ElseIf (str1 = "-y") Then
