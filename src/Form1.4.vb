@@ -460,6 +460,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub PlotFillPolygon(ByVal Nosu As Single, ByVal A As Single, ByVal RR As Single, ByVal GG As Single, ByVal BB As Single)
         Dim l As Integer
+        If SuDeclar.Brushset IsNot Nothing Then SuDeclar.Brushset.Dispose()
         SuDeclar.Brushset = New SolidBrush(Color.FromArgb(A, RR, GG, BB))
         If Nosu < 2 Then Exit Sub '單一點不填色
         ReDim SuDeclar.ppF(Nosu - 1)
@@ -478,7 +479,9 @@ Partial Public Class Form1
         If SuDeclar.MillerSelect <> "None" Then Exit Sub
         ' The brush and pen are replaced before the point-count check, so they stay changed even
         ' when fewer than 2 points return early.
+        If SuDeclar.Brushset IsNot Nothing Then SuDeclar.Brushset.Dispose()
         SuDeclar.Brushset = New SolidBrush(Color.FromArgb(255, RR, GG, BB))
+        If SuDeclar.penSet IsNot Nothing Then SuDeclar.penSet.Dispose()
         SuDeclar.penSet = New Pen(Color.FromArgb(255, RR, GG, BB), 1)
         If Nosu < 2 Then Exit Sub '單一點不填色
         ReDim SuDeclar.ppF(Nosu - 1)
@@ -495,6 +498,7 @@ Partial Public Class Form1
         ' shape is hollow and hides whatever was drawn beneath it. Any other value gives a solid
         ' fill with no outline.
         If Fill = 1 Then
+            SuDeclar.Brushset.Dispose()
             SuDeclar.Brushset = New SolidBrush(Me.StereoPG.BackColor)
             SuDeclar.myBufferPG.Graphics.FillPolygon(SuDeclar.Brushset, SuDeclar.ppF)
             SuDeclar.myBufferPG.Graphics.DrawPolygon(SuDeclar.penSet, SuDeclar.ppF)
