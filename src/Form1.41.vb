@@ -546,7 +546,7 @@ Partial Public Class Form1
         PlotStringScaleAddY(" B         B-face centrecd                 2                   0,0,0;1/2,  0,1/2")
         PlotStringScaleAddY(" I         Body   centrecd                 2                   0,0,0;1/2,1/2,1/2")
         SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(9))
-        PlotStringScaleAddY(" F         All-face centred                4                   0,0,0;1/2,1/2,0;  0,1/2,1/2;1/2,1/2,1/2")
+        PlotStringScaleAddY(" F         All-face centred                4                   0,0,0;1/2,1/2,0;  0,1/2,1/2;1/2,0,1/2")
         SuDeclar.BrushString = New SolidBrush(SuDeclar.SuQBcolor(2))
         PlotStringScaleAddY(" R         Rhombohedrally centred          3                   0,0,0;2/3,1/3,1/3;1/3,2/3,2/3 Obverse setting)")
         PlotStringScaleAddY("        description with hexagonal axes                        0,0,0;1/3,2/3,1/3;2/3,1/3,2/3 reverse setting)")
