@@ -10,6 +10,8 @@ Partial Public Class Form1
 
     Inherits System.Windows.Forms.Form
 
+    Private netPlotMakeTargetGraphics As Graphics
+
 #Region " Windows 窗體設計工具產生的程式碼 "
 
 
@@ -287,7 +289,10 @@ Partial Public Class Form1
 
     Private Sub NetPlotClear()
         currentContextNet = BufferedGraphicsManager.Current
-        myBufferNet = currentContextNet.Allocate(NetPlot.CreateGraphics, NetPlot.DisplayRectangle)
+        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
+        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
+        netPlotTargetGraphics = NetPlot.CreateGraphics
+        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
         myBufferNet.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 
@@ -297,7 +302,9 @@ Partial Public Class Form1
         StereoNetScale = 80 * NUDNetScale.Value / 10
 
         myBufferNet.Render()
-        myBufferNet.Render(NetPlot.CreateGraphics)
+        Using gNet As Graphics = NetPlot.CreateGraphics
+            myBufferNet.Render(gNet)
+        End Using
         NetPlot.Update()
     End Sub
 
@@ -319,7 +326,10 @@ Partial Public Class Form1
 
     Private Sub WWMakeFlatPlot()
         currentContextMake = BufferedGraphicsManager.Current
-        myBufferMake = currentContextPG.Allocate(NetPlotMake.CreateGraphics, NetPlotMake.DisplayRectangle)
+        If myBufferMake IsNot Nothing Then myBufferMake.Dispose()
+        If netPlotMakeTargetGraphics IsNot Nothing Then netPlotMakeTargetGraphics.Dispose()
+        netPlotMakeTargetGraphics = NetPlotMake.CreateGraphics
+        myBufferMake = currentContextPG.Allocate(netPlotMakeTargetGraphics, NetPlotMake.DisplayRectangle)
         myBufferMake.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferMake.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
         myBufferMake.Graphics.Clear(Color.FromArgb(255, 192, 192, 255))
@@ -339,7 +349,9 @@ Partial Public Class Form1
         Next i1
 
         myBufferMake.Render()
-        myBufferMake.Render(NetPlotMake.CreateGraphics)
+        Using gMake As Graphics = NetPlotMake.CreateGraphics
+            myBufferMake.Render(gMake)
+        End Using
         NetPlotMake.Update()
     End Sub
 
