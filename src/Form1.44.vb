@@ -217,6 +217,9 @@ Partial Public Class Form1
                                 TriangleSu(Four(1, 1), Four(1, 2), Four(1, 3), x0, y0, 0, RRatio, xx(3), yy(3), A3)
                         End Select
                         For ii = 1 To 3
+                            If PtestFile填滿.Checked = False Then
+                                PlotLineFlatMake(xx(ii - 1), yy(ii - 1), xx(ii), yy(ii))
+                            End If
                         Next ii
                         If PtestFile填滿.Checked = True Then
                             PlotFillPolygonFlatMake(3)
@@ -256,6 +259,9 @@ Partial Public Class Form1
                             Pa3(ii) = Pa3(ii) + Four(A1, 3)
                         Next ii
                         For ii = 1 To 32
+                            If PtestFile填滿.Checked = False Then
+                                PlotLineFlatMake(Pa1(ii - 1), Pa2(ii - 1), Pa1(ii), Pa2(ii))
+                            End If
                         Next ii
                         '填滿
                         If PtestFile填滿.Checked = True Then
@@ -296,19 +302,22 @@ Partial Public Class Form1
                             make一般轉軸(0, 0, 1, 3, RTriangle)
 
                         End If
-                        For ii = 33 To 64
+                        For ii = 33 To 62
                             ChangeCoordinateB(Pa1(ii - 1), Pa2(ii - 1), Pa3(ii - 1), Pa1(ii), Pa2(ii), Pa3(ii), RTriangle)
                         Next ii
-                        For ii = 0 To 64
+                        For ii = 0 To 62
                             xx(ii + 1) = Pa1(ii) + Four(A1, 1) : yy(ii + 1) = Pa2(ii) + Four(A1, 2)
                             Pa1(ii) = Pa1(ii) + Four(A1, 1) : Pa2(ii) = Pa2(ii) + Four(A1, 2)
                             Pa3(ii) = Pa3(ii) + Four(A1, 3)
                         Next ii
-                        For ii = 1 To 64
+                        For ii = 1 To 62
+                            If PtestFile填滿.Checked = False Then
+                                PlotLineFlatMake(Pa1(ii - 1), Pa2(ii - 1), Pa1(ii), Pa2(ii))
+                            End If
                         Next ii
                         '填滿
                         If PtestFile填滿.Checked = True Then
-                            PlotFillPolygonFlatMake(64)
+                            PlotFillPolygonFlatMake(62)
                         End If
                 End Select
             End If
