@@ -236,7 +236,7 @@ Partial Public Class Form1
                         TriangleSu(Four(1, 1), Four(1, 2), Four(1, 3), aveSX, aveSY, 0, Ratio, xx(3), yy(3), SZ1)
                     End If
                     For i = 1 To 3
-                        If PtestFile填滿.Checked = False Then PlotLinepTest(RndX(i - 1), RndY(i - 1), RndX(i), RndY(i), cx, cy)
+                        If PtestFile填滿.Checked = False Then PlotLinepTest(xx(i - 1), yy(i - 1), xx(i), yy(i), cx, cy)
                     Next i
                     If PtestFile填滿.Checked = True Then PlotFillPolygonTest(3, cx, cy)
                 ElseIf Pattern11 = 8 Then
@@ -323,20 +323,20 @@ Partial Public Class Form1
                     Else
                         make一般轉軸(0, 0, 1, 3, Matr)
                     End If
-                    For i = 33 To 64
+                    For i = 33 To 62
                         ChangeCoordinateB(RndX(i - 1), RndY(i - 1), RndZ(i - 1), RndX(i), RndY(i), RndZ(i), Matr)
                     Next
-                    For i = 0 To 64
+                    For i = 0 To 62
                         xx(i + 1) = RndX(i) + Four(SX1, 1)
                         yy(i + 1) = RndY(i) + Four(SX1, 2)
                         RndX(i) = RndX(i) + Four(SX1, 1)   'seperate
                         RndY(i) = RndY(i) + Four(SX1, 2)
                         RndZ(i) = RndZ(i) + Four(SX1, 3)
                     Next i
-                    For i = 1 To 64
+                    For i = 1 To 62
                         If PtestFile填滿.Checked = False Then PlotLinepTest(RndX(i - 1), RndY(i - 1), RndX(i), RndY(i), cx, cy)
                     Next i
-                    If PtestFile填滿.Checked = True Then PlotFillPolygonTest(64, cx, cy)
+                    If PtestFile填滿.Checked = True Then PlotFillPolygonTest(62, cx, cy)
                 End If
             End If
         Next RndPointCount
