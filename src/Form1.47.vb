@@ -10,6 +10,8 @@ Imports System.Math
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private ptestTargetGraphics As Graphics
+
     Private Sub WWMakeFlatTestPlot(題號 As Integer)
         Dim Xstart, Ystart As Single
         Dim gapY As Single
@@ -23,7 +25,10 @@ Partial Public Class Form1
 
         With Me
             currentContextTest = BufferedGraphicsManager.Current
-            myBufferTest = currentContextPG.Allocate(Ptest.CreateGraphics, Ptest.DisplayRectangle)
+            If myBufferTest IsNot Nothing Then myBufferTest.Dispose()
+            If ptestTargetGraphics IsNot Nothing Then ptestTargetGraphics.Dispose()
+            ptestTargetGraphics = Ptest.CreateGraphics
+            myBufferTest = currentContextPG.Allocate(ptestTargetGraphics, Ptest.DisplayRectangle)
             myBufferTest.Graphics.SmoothingMode = SmoothingMode.[AntiAlias]
             myBufferTest.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
             myBufferTest.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))
@@ -204,7 +209,9 @@ Partial Public Class Form1
 
 
             myBufferTest.Render()
-            myBufferTest.Render(Ptest.CreateGraphics)
+            Using renderGraphics As Graphics = Ptest.CreateGraphics
+                myBufferTest.Render(renderGraphics)
+            End Using
             Ptest.Update()
 
         End With
@@ -435,7 +442,7 @@ Partial Public Class Form1
             AAA(i, 2) = FlatPPMake(ii, i, 2) - gy
         Next i
 
-        XY2theda(AAA(jj, 1), AAA(jj + 1, 2), DD)
+        XY2theda(AAA(jj + 1, 1), AAA(jj + 1, 2), DD)
         ' The face is turned by -DD, flipped on one axis (Y or X), and turned back by DD.
         makeZ2D(-DD, AA1)
         For i = 1 To FlatEdgeMake + 1
