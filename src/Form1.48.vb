@@ -3,6 +3,8 @@ Imports System.Math
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    Private netPlotTargetGraphics As Graphics
+
 
     Private Sub FlatPlot(ByVal FlagPlotFlatMake As Boolean)
 
@@ -15,7 +17,10 @@ Partial Public Class Form1
         Dim sumx As Single
         Dim sumy As Single
         currentContextNet = BufferedGraphicsManager.Current
-        myBufferNet = currentContextNet.Allocate(NetPlot.CreateGraphics(), _
+        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
+        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
+        netPlotTargetGraphics = NetPlot.CreateGraphics()
+        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, _
             NetPlot.DisplayRectangle)
         '設定平滑
         myBufferNet.Graphics.SmoothingMode = _
@@ -62,6 +67,7 @@ Partial Public Class Form1
         For I = 1 To NoFlatFace
             sumx = 0
             sumy = 0
+            If penSet IsNot Nothing Then penSet.Dispose()
             penSet = New Pen(Color.FromArgb(255, 0, 0, 0), 1) '繪線工具筆
             For J = 1 To FlatEdge
                 PlotLineFlat(FlatPP(I, J, 1), FlatPP(I, J, 2), FlatPP(I, J + 1, 1), FlatPP(I, J + 1, 2))
@@ -80,9 +86,11 @@ Partial Public Class Form1
                 ' green, type 1 blue.
                 If Not FlatNeighbour(I, J, 3) = 2 Then
                     If FlatNeighbour(I, J, 3) = 3 Or FlatNeighbour(I, J, 3) = 4 Then
+                        If penSet IsNot Nothing Then penSet.Dispose()
                         penSet = New Pen(Color.FromArgb(255, 0, 200, 0), 1) '綠色線
                     End If
                     If FlatNeighbour(I, J, 3) = 1 Then
+                        If penSet IsNot Nothing Then penSet.Dispose()
                         penSet = New Pen(Color.FromArgb(255, 0, 0, 200), 1)
                     End If
                     PlotLineFlat(FlatPP(I, J, 1), FlatPP(I, J, 2), FlatPP(I, J + 1, 1), FlatPP(I, J + 1, 2))
@@ -98,6 +106,7 @@ Partial Public Class Form1
         If NetConnect.Checked = False Then Exit Sub
 
         ' Reached only when NetConnect is checked.
+        If penSet IsNot Nothing Then penSet.Dispose()
         penSet = New Pen(Color.FromArgb(255, 200, 0, 0), 1)
         For I = 1 To NoFlatFace
             For J = 1 To FlatEdge
