@@ -230,7 +230,7 @@ Partial Public Class Form1
                         End Select
                         For j = 1 To 3
                             If PtestFile填滿.Checked = False Then
-                                PlotLineFlat(am(j - 1), bm(j - 1), am(j), bm(j))
+                                PlotLineFlat(xx(j - 1), yy(j - 1), xx(j), yy(j))
                             End If
                         Next
                         If PtestFile填滿.Checked = True Then
@@ -313,23 +313,23 @@ Partial Public Class Form1
                         ' to half length at am(32), then steps back at -3 degrees, so the band
                         ' between the edge length and half of it is traced as one outline.
                         make一般轉軸(0, 0, 1, -3, gg)
-                        For j = 33 To 64
+                        For j = 33 To 62
                             ChangeCoordinateB(am(j - 1), bm(j - 1), cm(j - 1), am(j), bm(j), cm(j), gg)
                         Next
-                        For j = 0 To 64
+                        For j = 0 To 62
                             xx(j + 1) = am(j) + Four(SmallStereo(iline, i).vertice, 1)
                             yy(j + 1) = bm(j) + Four(SmallStereo(iline, i).vertice, 2)
                             am(j) = am(j) + Four(SmallStereo(iline, i).vertice, 1)
                             bm(j) = bm(j) + Four(SmallStereo(iline, i).vertice, 2)
                             cm(j) = cm(j) + Four(SmallStereo(iline, i).vertice, 3)
                         Next
-                        For j = 1 To 64
+                        For j = 1 To 62
                             If PtestFile填滿.Checked = False Then
                                 PlotLineFlat(am(j - 1), bm(j - 1), am(j), bm(j))
                             End If
                         Next
                         If PtestFile填滿.Checked = True Then
-                            PlotFillPolygonLineFlat(64)
+                            PlotFillPolygonLineFlat(62)
                         End If
                 End Select
 
