@@ -14,7 +14,7 @@ Partial Public Class Form1
 
     Public Sub PlotFillPolygon3(ByVal Nosu As Single, ByVal IICOLOR As Integer)
         Dim II As Integer
-        Brushset = New SolidBrush(SuQBcolor(10))
+        Brushset = New SolidBrush(SuQBcolor(IICOLOR))
         ' The brush is replaced before this guard, so even an early exit changes the shared
         ' Brushset. At least two points are needed.
         If Nosu < 2 Then Exit Sub
@@ -40,7 +40,7 @@ Partial Public Class Form1
 
     Public Sub PlotFillPolygonPtest(ByVal Nosu As Single, ByVal IICOLOR As Integer, ByVal cx As Single, ByVal cy As Single)
         Dim II As Integer
-        Brushset = New SolidBrush(SuQBcolor(10))
+        Brushset = New SolidBrush(SuQBcolor(IICOLOR))
         If Nosu < 2 Then Exit Sub
         ReDim ppF(Nosu - 1)
 
@@ -424,7 +424,10 @@ Partial Public Class Form1
                         YNPlotFlatFigure = True
                         NetPlot.BackColor = Color.White
                         currentContextNet = BufferedGraphicsManager.Current
-                        myBufferNet = currentContextNet.Allocate(NetPlot.CreateGraphics, NetPlot.DisplayRectangle)
+                        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
+                        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
+                        netPlotTargetGraphics = NetPlot.CreateGraphics
+                        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
                         myBufferNet.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                         myBufferNet.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
 
