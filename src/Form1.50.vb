@@ -385,7 +385,10 @@ Partial Public Class Form1
                 ' The net back buffer is reallocated to NetPlot's current size each time net mode
                 ' is entered. Net drawing needs this buffer to exist.
                 currentContextNet = BufferedGraphicsManager.Current
-                myBufferNet = currentContextNet.Allocate(NetPlot.CreateGraphics, NetPlot.DisplayRectangle)
+                If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
+                If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
+                netPlotTargetGraphics = NetPlot.CreateGraphics
+                myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferNet.Graphics.Clear(Drawing.Color.FromArgb(255, 255, 255, 255))
