@@ -32,6 +32,7 @@ Partial Public Class Form1
 		' File number 1 is shared by every LineInput below and by FileClose; all fields are read
 		' strictly in sequence, so one missing or extra line shifts every later value.
 		FileOpen(1, SuFile.FileNamePathWhole, OpenMode.Input)
+		Try
 
 		FileTemp = LineInput(1)			 'input 1
 		Iread = 1
@@ -164,6 +165,10 @@ Partial Public Class Form1
 		ReDim FileErr(0)
 		FileErr(0) = 1
 		FileClose(FileErr)
+		Catch
+			FileClose(1)
+			Throw
+		End Try
 		' Both scroll bars start at 1 before the first question is drawn.
 		VTest題號.Value = 1
 		VTest選項.Value = 1
