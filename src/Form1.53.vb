@@ -289,7 +289,7 @@ Partial Public Class Form1
                         'GET information
                         For ii = 1 To 3
                             If Not Me.PtestFile填滿.Checked Then
-                                PlotLinepTest(RecDataA(ii - 1), RecDataB(ii - 1), RecDataA(ii), RecDataB(ii), cx, cy)
+                                PlotLinepTest(xx(ii - 1), yy(ii - 1), xx(ii), yy(ii), cx, cy)
                             End If
                         Next ii
                         If Me.PtestFile填滿.Checked Then PlotFillPolygonTest(3, cx, cy)
@@ -369,15 +369,15 @@ Partial Public Class Form1
                             SuSubFun.ChangeCoordinateB(RecDataA(ii - 1), RecDataB(ii - 1), RecDataC(ii - 1), RecDataA(ii), RecDataB(ii), RecDataC(ii), rotateA)
                         Next ii
                         ' The inner edge starts at half of the outer arc's end point. It is then
-                        ' walked back in 32 steps of -3 degrees.
+                        ' walked back in 30 steps of -3 degrees.
                         RecDataA(32) = RecDataA(31) / 2
                         RecDataB(32) = RecDataB(31) / 2
                         RecDataC(32) = RecDataC(31) / 2
                         SuSubFun.make一般轉軸(0, 0, 1, -3, rotateA)
-                        For ii = 33 To 64
+                        For ii = 33 To 62
                             SuSubFun.ChangeCoordinateB(RecDataA(ii - 1), RecDataB(ii - 1), RecDataC(ii - 1), RecDataA(ii), RecDataB(ii), RecDataC(ii), rotateA)
                         Next ii
-                        For ii = 0 To 64
+                        For ii = 0 To 62
                             xx(ii + 1) = RecDataA(ii) + Four(rb0, 1)
                             yy(ii + 1) = RecDataB(ii) + Four(rb0, 2)
                             RecDataA(ii) = RecDataA(ii) + Four(rb0, 1)
@@ -385,12 +385,12 @@ Partial Public Class Form1
                             RecDataC(ii) = RecDataC(ii) + Four(rb0, 3)
                         Next ii
 
-                        For ii = 1 To 64
+                        For ii = 1 To 62
                             If Not Me.PtestFile填滿.Checked Then
                                 PlotLinepTest(RecDataA(ii - 1), RecDataB(ii - 1), RecDataA(ii), RecDataB(ii), cx, cy)
                             End If
                         Next ii
-                        If Me.PtestFile填滿.Checked Then PlotFillPolygonTest(64, cx, cy)
+                        If Me.PtestFile填滿.Checked Then PlotFillPolygonTest(62, cx, cy)
                 End Select
 
             End If
