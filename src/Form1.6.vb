@@ -3,6 +3,8 @@ Partial Public Class Form1
 
 #Region "Inherits System.Windows.Forms.Form"
 
+    Private allPlotTargetGraphics As Graphics
+
     Private Sub AllPlot()
         ' The Static counter keeps its value between calls and goes up on every call, even when
         ' the method exits early.
@@ -23,7 +25,10 @@ Partial Public Class Form1
 
         '---新增以下三行程式碼---
         currentContext = BufferedGraphicsManager.Current
-        myBuffer = currentContext.Allocate(CreateGraphics, DisplayRectangle)
+        If myBuffer IsNot Nothing Then myBuffer.Dispose()
+        If allPlotTargetGraphics IsNot Nothing Then allPlotTargetGraphics.Dispose()
+        allPlotTargetGraphics = CreateGraphics
+        myBuffer = currentContext.Allocate(allPlotTargetGraphics, DisplayRectangle)
 
         '--- Set some optional settings for quality rendering. ---
         myBuffer.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
@@ -36,7 +41,9 @@ Partial Public Class Form1
                 ' When the notes are unchanged, the existing net buffer is shown again instead of
                 ' being rebuilt.
                 myBufferNet.Render()
-                myBufferNet.Render(NetPlot.CreateGraphics)
+                Using netGraphics As Graphics = NetPlot.CreateGraphics
+                    myBufferNet.Render(netGraphics)
+                End Using
                 NetPlot.Update()
             Else
                 myBuffer.Graphics.Clear(Color.White)
