@@ -140,6 +140,12 @@ Partial Public Class Form1
                     Call OSSymbol2DR3(1)
 
                 Case 15
+                    Call OSSymbol2DLine(0, 0, 0, 1, 1, 0, "solid")
+                    Call OSSymbol2DLine(0.5, 0, 0, 1, 0.5, 0, "dash")
+                    Call OSSymbol2DLine(0, 0.5, 0, 0.5, 1, 0, "dash")
+                    Call OSSymbol2DLine(0, 0.5, 0, 1, 0.5, 0, "dash")
+                    Call OSSymbol2DLine(0.5, 0, 0, 0.5, 1, 0, "dash")
+
                     Call OSSymbol2DR3(1)
 
                 Case 16
