@@ -519,6 +519,7 @@ End Sub
             Case 183
                 OSSymbol3DMab("aT8")
                 OSSymbol3DMab("mT5j")
+                OSSymbol3DMab("mT5i")
                 OSSymbol3DMab("aT4")
                 OSSymbol3DR6("R6C4")
                 OSSymbol3DR3("R3C2")
@@ -535,7 +536,7 @@ End Sub
                 OSSymbol3DMab("nT8")
                 OSSymbol3DMab("cT5j")
                 OSSymbol3DMab("mT5i")
-                OSSymbol3DMab("nT4")
+                OSSymbol3DMab("aT4")
                 OSSymbol3DR6("R63C4")
                 OSSymbol3DR3("R3C2")
                 OSSymbol3DR2("R21C5e")
