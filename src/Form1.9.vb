@@ -116,7 +116,7 @@ Partial Public Class Form1
                 OSSymbol3DArrow("A2Head1H1/8XY0101Dis1")
             Case 93
                 OSSymbol3DR2("R2C4e")
-                OSSymbol3DR4("R43C5")
+                OSSymbol3DR4("R42C5")
                 OSSymbol3DArrow("CAsw2H0/1Ase2H0/1Dis1")
                 OSSymbol3DArrow("EAsw1H0/1Ase1H0/1Dis1")
                 OSSymbol3DArrow("A3Head2H0/1XY1111Dis1")
@@ -127,7 +127,7 @@ Partial Public Class Form1
                 OSSymbol3DArrow("EAsw1H0/1Ase1H0/1Dis1")
                 OSSymbol3DArrow("A2Head1H1/4XY1111Dis1")
             Case 95
-                OSSymbol3DR4("R41C5")
+                OSSymbol3DR4("R43C5")
                 OSSymbol3DR2("R21C4e")
                 ' 95 (P4322) is the enantiomorph of 91 (P4122). Its CAsw and EAsw calls carry the
                 ' fractions 3/8 and 1/8 where 91 has 1/8 and 3/8.
@@ -388,7 +388,7 @@ Partial Public Class Form1
                 OSSymbol3DArrow("CAsw2H0/1Ase2H0/1Dis1")
                 OSSymbol3DArrow("EAsw1H0/1Ase1H0/1Dis1")
                 OSSymbol3DR4("R4*C5H0/1")
-                OSSymbol3DR2("R21*C4eH0/1")
+                OSSymbol3DR2("R2*C4eH0/1")
             Case 124
                 OSSymbol3DMc("m0/1")
                 OSSymbol3DMab("ca3")
@@ -427,7 +427,7 @@ Partial Public Class Form1
             Case 127
                 OSSymbol3DMc("m0/1")
                 OSSymbol3DMab("aa2")
-                OSSymbol3DMab("ab2")
+                OSSymbol3DMab("bb2")
                 OSSymbol3DMab("aX")
                 OSSymbol3DMab("mab4")
                 OSSymbol3DArrow("A2Head1H0/1XY1111Dis1")
@@ -454,7 +454,7 @@ Partial Public Class Form1
                 OSSymbol3DMab("mab4")
                 OSSymbol3DArrow("A2Head1H0/1XY1111Dis1")
                 OSSymbol3DArrow("CAsw2H0/1Ase2H0/1Dis1")
-                OSSymbol3DArrow("EAsw2H0/1Ase2H0/1Dis1")
+                OSSymbol3DArrow("EAsw1H0/1Ase1H0/1Dis1")
                 OSSymbol3DR4("R4bC5H0/1")
                 OSSymbol3DR4("R4C4e")
                 OSSymbol3DI("I4H0/1")
@@ -624,8 +624,8 @@ Partial Public Class Form1
                 OSSymbol3DI("Ia6H1/8")
                 OSSymbol3DI("Ib6H3/8")
             Case 142
-                OSSymbol3DMc("a1/4")
-                OSSymbol3DMc("b0/1")
+                OSSymbol3DMc("a3/8")
+                OSSymbol3DMc("b1/8")
                 OSSymbol3DMab("ca3")
                 OSSymbol3DMab("cb3")
                 OSSymbol3DMab("aa2")
