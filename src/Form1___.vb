@@ -111,7 +111,7 @@ Partial Public Class Form1
                             End If
 
                         Case Else
-                            For i = 1 To (pTestPP(題號, 0).幾邊形 + 1)
+                            For i = 1 To (pTestPP(題號, 選項).幾邊形 + 1)
                                 xx(i) = pTestData(題號, 選項, k1, i, 1)
                                 yy(i) = pTestData(題號, 選項, k1, i, 2)
                             Next
@@ -146,6 +146,7 @@ Partial Public Class Form1
         ' Write all image encoders.
         Dim myBrush As Color = Color.Black
         Dim myFont As New Font("Arial", 8)
+        Dim textBrush As New SolidBrush(myBrush)
         Dim i As Integer = 0
         If (len > 0) Then
             ' Create strings to draw. Prepare the DrawData string array.
@@ -167,14 +168,16 @@ Partial Public Class Form1
             DescriptionLength = DrawData.GetLength(0)
             Dim Position As Integer = 20
             For j = 0 To DescriptionLength - 1
-                e.Graphics.DrawString(DrawData(j), myFont, New SolidBrush(myBrush), 20, Position)
+                e.Graphics.DrawString(DrawData(j), myFont, textBrush, 20, Position)
                 ' Lines are spaced 12 pixels apart from y = 20. For example, codec 2's first line
                 ' is slot 20, drawn at y = 260.
                 Position = Position + 12
             Next
         Else 'if no codecs are found, simply write a string indicating this fact.
-            e.Graphics.DrawString("No Codecs Found", myFont, New SolidBrush(myBrush), 20, 20)
+            e.Graphics.DrawString("No Codecs Found", myFont, textBrush, 20, 20)
         End If
+        textBrush.Dispose()
+        myFont.Dispose()
     End Sub
     Private Sub SaveBmpAsPNG()
         ' Import Button.bmp and save as button.JPEG
@@ -213,6 +216,8 @@ Partial Public Class Form1
 
         myBufferTest.Render(g)
         b.Save(SuSaveFile.FileName, System.Drawing.Imaging.ImageFormat.Bmp)
+        g.Dispose()
+        b.Dispose()
 
         MeUpdate()  ' ----------------------------------------- 刷新
 
