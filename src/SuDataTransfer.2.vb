@@ -297,14 +297,14 @@ Next_K:
                 cN = 56
                 cC = 76
                 IWIDTH = iWidthH
-                h = 1 / 12
+                h = 7 / 12
 
             Case "11/12"
                 cP = 67
                 cN = 57
                 cC = 77
                 IWIDTH = iWidthH
-                h = 5 / 12
+                h = 11 / 12
 
 
         End Select
