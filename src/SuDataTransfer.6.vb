@@ -125,7 +125,7 @@ Partial Module SuDataTransfer
 			y2 = y1
 			Z2 = Z1
 			Exit Sub
-		ElseIf Theda < 0.03 Then 
+		ElseIf Theda < 0.03 Or Theda > 179.97 Then 
 			x2 = -x1
 			y2 = -y1
 			Z2 = -Z1
