@@ -368,7 +368,7 @@ Nextis:
         Call MakeSurface("5bc65")
         Call MakeSurface("16c71")
         Call MakeSurface("1234561")
-        Call MakeSurface("7bca987")
+        Call MakeSurface("7cba987")
     End Sub
     Sub MakeSurface(ByVal line123)
         Dim i, b(100) As Integer
@@ -408,7 +408,7 @@ Nextis:
             xYz4(no4, i, 4) = 1
         Next
         Attri4(no4, 0) = Umotif
-        Attri4(no4, 1) = 5
+        Attri4(no4, 1) = NoPoint
         Attri4(no4, 2) = 1
         Attri4(no4, 3) = Ucolor
         Attri4(no4, 4) = 0
