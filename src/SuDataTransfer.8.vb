@@ -119,7 +119,7 @@ Partial Module SuDataTransfer
                 YY2 = 0.4
                 YY3 = 0.2
                 Umotif = 41
-                NoPoint = 20
+                NoPoint = 21
                 ObjectC(1, 1) = X0
                 ObjectC(1, 2) = 1.25
                 ObjectC(1, 3) = 0.0
@@ -830,7 +830,7 @@ Partial Module SuDataTransfer
                 FindOneExtensionPoint(XX2, YY2, XX1, YY1, R1, X_mD, Y_mD)
                 ObjectC(13, 1) = X_mD
                 ObjectC(13, 2) = Y_mD
-                ObjectC(1, 3) = 0.0
+                ObjectC(13, 3) = 0.0
             Case "N65"
                 ' The corners are N61's with y negated, which makes them run counterclockwise. The
                 ' call sequence is unchanged.
@@ -912,7 +912,7 @@ Partial Module SuDataTransfer
                 FindOneExtensionPoint(XX2, YY2, XX1, YY1, R1, X_mD, Y_mD)
                 ObjectC(13, 1) = X_mD
                 ObjectC(13, 2) = Y_mD
-                ObjectC(1, 3) = 0.0
+                ObjectC(13, 3) = 0.0
 
             Case "N6", "N6*", "N6b"
                 ' A regular hexagon on the unit circle with corners 60 degrees apart. Point 7
