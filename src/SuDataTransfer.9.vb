@@ -204,7 +204,7 @@ Partial Module SuDataTransfer
 
             Case Is = "四角形2"
                 Umotif = 6
-                NoPoint = 9
+                NoPoint = 7
                 gx = 0.707 : aa = 0.707
                 gY = 0.707 : bb = -0.707
                 gz = -0.707 : p = -0.707
