@@ -22,8 +22,13 @@ Module SuFace
         Dim m6 As Single
         Dim rx As Single, ry As Single, rz As Single
 
-        ' Returns before AxisFlag is reset, so results from an earlier call stay in place.
-        If NoOfface1 = 0 Then Exit Sub
+        ' With no faces, clears AxisFlag so that results from an earlier call do not stay in place.
+        If NoOfface1 = 0 Then
+            For j = 1 To 3
+                AxisFlag(j) = 0
+            Next
+            Exit Sub
+        End If
 
         For j = 1 To 3 ' 3 for j is for a b c each.
             AxisFlag(j) = 0 ' default is no intersection
