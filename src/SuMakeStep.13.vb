@@ -61,20 +61,20 @@ Partial Module SuMakeStep
                                 End If
                             End If
                         ElseIf Abs(DX1) < d1 And Abs(DX2) < d1 And Abs(Dy2) > d1 And Abs(Dz2) > d1 Then
-                            If Abs(Dy2 / Dy1 - Dz2 / Dz1) < d1 And Abs(Dz2 / Dz1) > 0 And Abs(Dz2 / Dz1) < 1 Then GoTo Label3
+                            If Abs(Dy2 / Dy1 - Dz2 / Dz1) < d1 And Dz2 / Dz1 > 0 And Dz2 / Dz1 < 1 Then GoTo Label3
                         ElseIf Abs(Dy1) < d1 And Abs(Dy2) < d1 And Abs(DX2) > d1 And Abs(Dz2) > d1 Then
-                            If Abs(DX2 / DX1 - Dz2 / Dz1) < d1 And Abs(Dz2 / Dz1) > 0 And Abs(Dz2 / Dz1) < 1 Then GoTo Label3
+                            If Abs(DX2 / DX1 - Dz2 / Dz1) < d1 And Dz2 / Dz1 > 0 And Dz2 / Dz1 < 1 Then GoTo Label3
                         ElseIf Abs(Dz1) < d1 And Abs(Dz2) < d1 And Abs(Dy2) > d1 And Abs(DX2) > d1 Then
-                            If Abs(Dy2 / Dy1 - DX2 / DX1) < d1 And Abs(DX2 / DX1) > 0 And Abs(DX2 / DX1) < 1 Then GoTo Label3
+                            If Abs(Dy2 / Dy1 - DX2 / DX1) < d1 And DX2 / DX1 > 0 And DX2 / DX1 < 1 Then GoTo Label3
                         Else
                         End If
                     Else
                         If Abs(DX2) > d1 And Abs(Dy2) > d1 And Abs(Dz2) > d1 Then
                             If DX2 <> DX1 And Dy2 <> Dy1 And Dz2 <> Dz1 Then
                                 If Abs(Dy2 / Dy1 - Dz2 / Dz1) < d1 Then
-                                    ' All three component ratios must agree. Abs below 1 and
-                                    ' DX2<>DX1 exclude i1, and Abs(Dz2)>d1 excludes i2.
-                                    If Abs(DX2 / DX1 - Dz2 / Dz1) < d1 And Abs(Dz2 / Dz1) < 1 Then GoTo Label3
+                                    ' All three component ratios must agree. A ratio between 0 and 1
+                                    ' and DX2<>DX1 exclude i1, and Abs(Dz2)>d1 excludes i2.
+                                    If Abs(DX2 / DX1 - Dz2 / Dz1) < d1 And Dz2 / Dz1 > 0 And Dz2 / Dz1 < 1 Then GoTo Label3
                                 End If
                             End If
                         End If
