@@ -22,7 +22,7 @@ Module SuMakeStep
                 ' the Else branch. So passing "h0l" while this is "c", or "001" while it is not,
                 ' leaves NoOfForm unchanged. The same split is used for "2*", "1m" and "2/m".
                 If SuDeclar.單斜晶系bc = "c" Then
-                    If SuDeclar.MillerSelect = "hkl" Then SuDeclar.NoOfForm = 3
+                    If SuDeclar.MillerSelect = "hkl" Then SuDeclar.NoOfForm = 4
                     If SuDeclar.MillerSelect = "hk0" Then SuDeclar.NoOfForm = 2
                     If SuDeclar.MillerSelect = "001" Then SuDeclar.NoOfForm = 1
                 Else
