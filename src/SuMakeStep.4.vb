@@ -110,7 +110,7 @@ Partial Module SuMakeStep
         ppSGLorderel(141) = "0w14-0134-0008-00h8-0qz8-x0016-xr716-0yz16-xyz32"
         ppSGLorderel(142) = "0q38-0q18-00016-0qz16-x0q16-xr116-xyz32"
         ppSGLorderel(146) = "xxx1-xyz3"
-        ppSGLorderel(148) = "0001-hhh1-xxx2-h003-h003-0hh3-xyz6"
+        ppSGLorderel(148) = "0001-hhh1-xxx2-h003-0hh3-xyz6"
         ppSGLorderel(155) = "0001-hhh1-xxx2-0yY3-hyY3-xyz6"
         ppSGLorderel(160) = "xxx1-xxz3-xyz6"
         ppSGLorderel(161) = "xxx2-xyz6"
