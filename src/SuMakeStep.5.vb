@@ -237,7 +237,7 @@ Partial Module SuMakeStep
         ppSGSu(187) = "0001-00h1-ot01-oth1-to01-toh1-00z2-otz2-toz2-xX03-xXh3-xy06-xyh6-xXz6-xyz12"
         ppSGSu(188) = "0002-00q2-ot02-otq2-to02-toq2-00z4-otz4-toz4-xX06-xyq6-xyz12"
         ppSGSu(189) = "0001-00h1-ot02-oth2-00z2-x003-x0h3-otz4-x0z6-xy06-xyh6-xyz12"
-        ppSGSu(190) = "0002-00q2-otq2-toq2-00z4-otz4-x006-xyz6-xyz12"
+        ppSGSu(190) = "0002-00q2-otq2-toq2-00z4-otz4-x006-xyq6-xyz12"
         ppSGSu(191) = "0001-00h1-ot02-oth2-00z2-h003-h0h3-otz4-h0z6-x006-x0h6-xD06-xDh6-x0z12-xDz12-xy012-xyh12-xyz24"
         ppSGSu(192) = "00q2-0002-otq4-ot04-00z4-h0q6-h006-otz8-h0z12-x0q12-xDq12-xy012-xyz24"
         ppSGSu(193) = "00q2-0002-otq4-ot04-00z4-h006-x0q6-otz8-xD012-xyq12-x0z12-xyz24"
