@@ -106,6 +106,22 @@ Public Class GroupsTests
     End Sub
 
     <Fact>
+    Public Sub EachRotationButtonTurnsAboutItsOwnAxis()
+        Dim f = OpenMotif()
+        Try
+            PickGroup(f, "Cubic", 221)
+            Dim copies = Function(b As Button)
+                             Click(f.OneStepOneMotif)
+                             Click(b)
+                             Return String.Join(" ", Enumerable.Range(1, SuDeclar.NoF).Select(Function(i) Math.Round(SuDeclar.xYzF(i, 1, 1), 3) & "," & Math.Round(SuDeclar.xYzF(i, 1, 3), 3)))
+                         End Function
+            Assert.NotEqual(copies(f.OneStepSRotation73), copies(f.OneStepSRotation74))   ' R+0+ and R-0+
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub BSettingKeepsItsNamesAndSteps()
         Dim f = OpenMotif()
         Try

@@ -52,6 +52,7 @@ Public Class StructuresTests
                 Assert.True(HasAtom("S", t(0), t(1), t(2)), "S " & String.Join(" ", t))
             Next
             Assert.True(HasDistance(5.409 * Math.Sqrt(3) / 4))
+            Assert.False(HasDistance(5.409 * Math.Sqrt(2)))     ' a Zn at the face centre lies between
 
             ' PlotAtom at AtomScale 100: each ball's radius is its bond-end trim, Zn's 0.61 cell
             ' units, times PlotScale in pixels, so the outlines change
