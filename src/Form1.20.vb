@@ -7,7 +7,7 @@ Imports System
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private stereoPGTarget As Graphics
+    Private myTargetPG As Graphics
 
     ''' <summary>
     ''' This is shared by all draggable panels. The panel under the cursor is placed at the cursor
@@ -155,11 +155,11 @@ Partial Public Class Form1
             StereoPG.Visible = True
             currentContextPG = BufferedGraphicsManager.Current
             If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-            If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
-            stereoPGTarget = StereoPG.CreateGraphics
+            If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
+            myTargetPG = StereoPG.CreateGraphics
             ' A buffer is allocated against the picture box's current Graphics. The drawing is
             ' done off-screen, then copied to the control in one step.
-            myBufferPG = currentContextPG.Allocate(stereoPGTarget, StereoPG.DisplayRectangle)
+            myBufferPG = currentContextPG.Allocate(myTargetPG, StereoPG.DisplayRectangle)
             myBufferPG.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             myBufferPG.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
             myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

@@ -10,7 +10,7 @@ Imports System.Drawing.Printing
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private symOpTargetGraphics As Graphics
+    Private myTargetSymOp As Graphics
 
     Private Sub MakeAxisABC()
         'MAKE基本向量a,b,c
@@ -357,10 +357,10 @@ a1:
 
         currentContextSymOp = Drawing.BufferedGraphicsManager.Current
         If myBufferSymOp IsNot Nothing Then myBufferSymOp.Dispose()
-        If symOpTargetGraphics IsNot Nothing Then symOpTargetGraphics.Dispose()
-        symOpTargetGraphics = MillerSymOp.CreateGraphics
+        If myTargetSymOp IsNot Nothing Then myTargetSymOp.Dispose()
+        myTargetSymOp = MillerSymOp.CreateGraphics
 
-        myBufferSymOp = currentContextSymOp.Allocate(symOpTargetGraphics, MillerSymOp.DisplayRectangle)
+        myBufferSymOp = currentContextSymOp.Allocate(myTargetSymOp, MillerSymOp.DisplayRectangle)
         myBufferSymOp.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         myBufferSymOp.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
         myBufferSymOp.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

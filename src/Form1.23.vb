@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private targetGraphicsMI As Graphics
+    Private myTargetMI As Graphics
 
     ''' <summary>
     ''' Renders the stereographic plot of plane poles for the selected Miller index into an
@@ -22,10 +22,10 @@ Partial Public Class Form1
             Exit Sub
         End If
         If myBufferMI IsNot Nothing Then myBufferMI.Dispose()
-        If targetGraphicsMI IsNot Nothing Then targetGraphicsMI.Dispose()
+        If myTargetMI IsNot Nothing Then myTargetMI.Dispose()
         currentContextMI = BufferedGraphicsManager.Current
-        targetGraphicsMI = StereoMiller.CreateGraphics()
-        myBufferMI = currentContextMI.Allocate(targetGraphicsMI,
+        myTargetMI = StereoMiller.CreateGraphics()
+        myBufferMI = currentContextMI.Allocate(myTargetMI,
          StereoMiller.DisplayRectangle)
         myBufferMI.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 

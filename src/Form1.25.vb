@@ -271,9 +271,9 @@ Partial Public Class Form1
         ' A new buffer is allocated on each call, sized to the current DisplayRectangle, and
         ' replaces myBufferPG.
         If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-        If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
-        stereoPGTarget = Me.StereoPG.CreateGraphics()
-        myBufferPG = currentContextPG.Allocate(stereoPGTarget, Me.StereoPG.DisplayRectangle)
+        If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
+        myTargetPG = Me.StereoPG.CreateGraphics()
+        myBufferPG = currentContextPG.Allocate(myTargetPG, Me.StereoPG.DisplayRectangle)
 
         With myBufferPG.Graphics
             '品質を高くする

@@ -189,9 +189,9 @@ Partial Public Class Form1
                 StereoPG.Visible = True
                 currentContextPG = BufferedGraphicsManager.Current
                 If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-                If stereoPGTarget IsNot Nothing Then stereoPGTarget.Dispose()
-                stereoPGTarget = StereoPG.CreateGraphics()
-                myBufferPG = currentContextPG.Allocate(stereoPGTarget, StereoPG.DisplayRectangle)
+                If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
+                myTargetPG = StereoPG.CreateGraphics()
+                myBufferPG = currentContextPG.Allocate(myTargetPG, StereoPG.DisplayRectangle)
                 myBufferPG.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferPG.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 192))
@@ -326,9 +326,9 @@ Partial Public Class Form1
                 NetPlot.Visible = True
                 currentContextNet = BufferedGraphicsManager.Current
                 If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
-                netPlotTargetGraphics = NetPlot.CreateGraphics()
-                myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
+                If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
+                myTargetNet = NetPlot.CreateGraphics()
+                myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 

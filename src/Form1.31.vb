@@ -14,7 +14,7 @@ Imports System.Windows.Forms
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private stereoTarget3 As Graphics
+    Private myTarget3 As Graphics
 
 
     Private Sub PlotAxisStereoPolyhedronTrans(ByVal id As Integer)
@@ -160,9 +160,9 @@ Partial Public Class Form1
 
         currentContext3 = BufferedGraphicsManager.Current
         If myBuffer3 IsNot Nothing Then myBuffer3.Dispose()
-        If stereoTarget3 IsNot Nothing Then stereoTarget3.Dispose()
-        stereoTarget3 = Me.StereoPolyhedron.CreateGraphics()
-        myBuffer3 = currentContext3.Allocate(stereoTarget3, Me.StereoPolyhedron.DisplayRectangle)
+        If myTarget3 IsNot Nothing Then myTarget3.Dispose()
+        myTarget3 = Me.StereoPolyhedron.CreateGraphics()
+        myBuffer3 = currentContext3.Allocate(myTarget3, Me.StereoPolyhedron.DisplayRectangle)
 
         myBuffer3.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         myBuffer3.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault

@@ -10,7 +10,7 @@ Partial Public Class Form1
 
     Inherits System.Windows.Forms.Form
 
-    Private netPlotMakeTargetGraphics As Graphics
+    Private myTargetMake As Graphics
 
 #Region " Windows 窗體設計工具產生的程式碼 "
 
@@ -290,9 +290,9 @@ Partial Public Class Form1
     Private Sub NetPlotClear()
         currentContextNet = BufferedGraphicsManager.Current
         If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
-        netPlotTargetGraphics = NetPlot.CreateGraphics
-        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
+        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
+        myTargetNet = NetPlot.CreateGraphics
+        myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
         myBufferNet.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 
@@ -327,9 +327,9 @@ Partial Public Class Form1
     Private Sub WWMakeFlatPlot()
         currentContextMake = BufferedGraphicsManager.Current
         If myBufferMake IsNot Nothing Then myBufferMake.Dispose()
-        If netPlotMakeTargetGraphics IsNot Nothing Then netPlotMakeTargetGraphics.Dispose()
-        netPlotMakeTargetGraphics = NetPlotMake.CreateGraphics
-        myBufferMake = currentContextPG.Allocate(netPlotMakeTargetGraphics, NetPlotMake.DisplayRectangle)
+        If myTargetMake IsNot Nothing Then myTargetMake.Dispose()
+        myTargetMake = NetPlotMake.CreateGraphics
+        myBufferMake = currentContextPG.Allocate(myTargetMake, NetPlotMake.DisplayRectangle)
         myBufferMake.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferMake.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
         myBufferMake.Graphics.Clear(Color.FromArgb(255, 192, 192, 255))

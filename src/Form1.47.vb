@@ -10,7 +10,7 @@ Imports System.Math
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private ptestTargetGraphics As Graphics
+    Private myTargetTest As Graphics
 
     Private Sub WWMakeFlatTestPlot(題號 As Integer)
         Dim Xstart, Ystart As Single
@@ -26,9 +26,9 @@ Partial Public Class Form1
         With Me
             currentContextTest = BufferedGraphicsManager.Current
             If myBufferTest IsNot Nothing Then myBufferTest.Dispose()
-            If ptestTargetGraphics IsNot Nothing Then ptestTargetGraphics.Dispose()
-            ptestTargetGraphics = Ptest.CreateGraphics
-            myBufferTest = currentContextPG.Allocate(ptestTargetGraphics, Ptest.DisplayRectangle)
+            If myTargetTest IsNot Nothing Then myTargetTest.Dispose()
+            myTargetTest = Ptest.CreateGraphics
+            myBufferTest = currentContextPG.Allocate(myTargetTest, Ptest.DisplayRectangle)
             myBufferTest.Graphics.SmoothingMode = SmoothingMode.[AntiAlias]
             myBufferTest.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
             myBufferTest.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

@@ -3,7 +3,7 @@ Imports System.Math
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private netPlotTargetGraphics As Graphics
+    Private myTargetNet As Graphics
 
 
     Private Sub FlatPlot(ByVal FlagPlotFlatMake As Boolean)
@@ -18,9 +18,9 @@ Partial Public Class Form1
         Dim sumy As Single
         currentContextNet = BufferedGraphicsManager.Current
         If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
-        netPlotTargetGraphics = NetPlot.CreateGraphics()
-        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, _
+        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
+        myTargetNet = NetPlot.CreateGraphics()
+        myBufferNet = currentContextNet.Allocate(myTargetNet, _
             NetPlot.DisplayRectangle)
         '設定平滑
         myBufferNet.Graphics.SmoothingMode = _

@@ -425,9 +425,9 @@ Partial Public Class Form1
                         NetPlot.BackColor = Color.White
                         currentContextNet = BufferedGraphicsManager.Current
                         If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                        If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
-                        netPlotTargetGraphics = NetPlot.CreateGraphics
-                        myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
+                        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
+                        myTargetNet = NetPlot.CreateGraphics
+                        myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
                         myBufferNet.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                         myBufferNet.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
 

@@ -386,9 +386,9 @@ Partial Public Class Form1
                 ' is entered. Net drawing needs this buffer to exist.
                 currentContextNet = BufferedGraphicsManager.Current
                 If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                If netPlotTargetGraphics IsNot Nothing Then netPlotTargetGraphics.Dispose()
-                netPlotTargetGraphics = NetPlot.CreateGraphics
-                myBufferNet = currentContextNet.Allocate(netPlotTargetGraphics, NetPlot.DisplayRectangle)
+                If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
+                myTargetNet = NetPlot.CreateGraphics
+                myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferNet.Graphics.Clear(Drawing.Color.FromArgb(255, 255, 255, 255))

@@ -3,7 +3,7 @@ Partial Public Class Form1
 
 #Region "Inherits System.Windows.Forms.Form"
 
-    Private allPlotTargetGraphics As Graphics
+    Private myTarget As Graphics
 
     Private Sub AllPlot()
         ' The Static counter keeps its value between calls and goes up on every call, even when
@@ -26,9 +26,9 @@ Partial Public Class Form1
         '---新增以下三行程式碼---
         currentContext = BufferedGraphicsManager.Current
         If myBuffer IsNot Nothing Then myBuffer.Dispose()
-        If allPlotTargetGraphics IsNot Nothing Then allPlotTargetGraphics.Dispose()
-        allPlotTargetGraphics = CreateGraphics
-        myBuffer = currentContext.Allocate(allPlotTargetGraphics, DisplayRectangle)
+        If myTarget IsNot Nothing Then myTarget.Dispose()
+        myTarget = CreateGraphics
+        myBuffer = currentContext.Allocate(myTarget, DisplayRectangle)
 
         '--- Set some optional settings for quality rendering. ---
         myBuffer.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
