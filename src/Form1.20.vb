@@ -154,12 +154,9 @@ Partial Public Class Form1
         If ProjectionCheck0.Checked = True Then
             StereoPG.Visible = True
             currentContextPG = BufferedGraphicsManager.Current
-            If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-            If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
-            myTargetPG = StereoPG.CreateGraphics
             ' A buffer is allocated against the picture box's current Graphics. The drawing is
             ' done off-screen, then copied to the control in one step.
-            myBufferPG = currentContextPG.Allocate(myTargetPG, StereoPG.DisplayRectangle)
+            AllocateBuffer(currentContextPG, StereoPG, myBufferPG, myTargetPG)
             myBufferPG.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             myBufferPG.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
             myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

@@ -356,11 +356,8 @@ a1:
         If ProjectionCheck5.Checked = False Then Exit Sub
 
         currentContextSymOp = Drawing.BufferedGraphicsManager.Current
-        If myBufferSymOp IsNot Nothing Then myBufferSymOp.Dispose()
-        If myTargetSymOp IsNot Nothing Then myTargetSymOp.Dispose()
-        myTargetSymOp = MillerSymOp.CreateGraphics
 
-        myBufferSymOp = currentContextSymOp.Allocate(myTargetSymOp, MillerSymOp.DisplayRectangle)
+        AllocateBuffer(currentContextSymOp, MillerSymOp, myBufferSymOp, myTargetSymOp)
         myBufferSymOp.Graphics.SmoothingMode = SmoothingMode.AntiAlias
         myBufferSymOp.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
         myBufferSymOp.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

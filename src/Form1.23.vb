@@ -21,12 +21,8 @@ Partial Public Class Form1
         If Me.ProjectionCheck1.Checked = False Then
             Exit Sub
         End If
-        If myBufferMI IsNot Nothing Then myBufferMI.Dispose()
-        If myTargetMI IsNot Nothing Then myTargetMI.Dispose()
         currentContextMI = BufferedGraphicsManager.Current
-        myTargetMI = StereoMiller.CreateGraphics()
-        myBufferMI = currentContextMI.Allocate(myTargetMI,
-         StereoMiller.DisplayRectangle)
+        AllocateBuffer(currentContextMI, StereoMiller, myBufferMI, myTargetMI)
         myBufferMI.Graphics.SmoothingMode = SmoothingMode.AntiAlias
 
         ' Set up the TextRenderingHint property. 

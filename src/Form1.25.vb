@@ -270,10 +270,7 @@ Partial Public Class Form1
         currentContextPG = BufferedGraphicsManager.Current
         ' A new buffer is allocated on each call, sized to the current DisplayRectangle, and
         ' replaces myBufferPG.
-        If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-        If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
-        myTargetPG = Me.StereoPG.CreateGraphics()
-        myBufferPG = currentContextPG.Allocate(myTargetPG, Me.StereoPG.DisplayRectangle)
+        AllocateBuffer(currentContextPG, StereoPG, myBufferPG, myTargetPG)
 
         With myBufferPG.Graphics
             '品質を高くする

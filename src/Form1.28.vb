@@ -188,10 +188,7 @@ Partial Public Class Form1
             If ProjectionCheck0.Checked = True Then
                 StereoPG.Visible = True
                 currentContextPG = BufferedGraphicsManager.Current
-                If myBufferPG IsNot Nothing Then myBufferPG.Dispose()
-                If myTargetPG IsNot Nothing Then myTargetPG.Dispose()
-                myTargetPG = StereoPG.CreateGraphics()
-                myBufferPG = currentContextPG.Allocate(myTargetPG, StereoPG.DisplayRectangle)
+                AllocateBuffer(currentContextPG, StereoPG, myBufferPG, myTargetPG)
                 myBufferPG.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferPG.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferPG.Graphics.Clear(Color.FromArgb(255, 255, 255, 192))
@@ -325,10 +322,7 @@ Partial Public Class Form1
                 NetPlot.BackColor = Color.White
                 NetPlot.Visible = True
                 currentContextNet = BufferedGraphicsManager.Current
-                If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
-                myTargetNet = NetPlot.CreateGraphics()
-                myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
+                AllocateBuffer(currentContextNet, NetPlot, myBufferNet, myTargetNet)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 

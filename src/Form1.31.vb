@@ -159,10 +159,7 @@ Partial Public Class Form1
         End If
 
         currentContext3 = BufferedGraphicsManager.Current
-        If myBuffer3 IsNot Nothing Then myBuffer3.Dispose()
-        If myTarget3 IsNot Nothing Then myTarget3.Dispose()
-        myTarget3 = Me.StereoPolyhedron.CreateGraphics()
-        myBuffer3 = currentContext3.Allocate(myTarget3, Me.StereoPolyhedron.DisplayRectangle)
+        AllocateBuffer(currentContext3, StereoPolyhedron, myBuffer3, myTarget3)
 
         myBuffer3.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.AntiAlias
         myBuffer3.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault

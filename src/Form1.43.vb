@@ -289,10 +289,7 @@ Partial Public Class Form1
 
     Private Sub NetPlotClear()
         currentContextNet = BufferedGraphicsManager.Current
-        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
-        myTargetNet = NetPlot.CreateGraphics
-        myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
+        AllocateBuffer(currentContextNet, NetPlot, myBufferNet, myTargetNet)
         myBufferNet.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
 
@@ -326,10 +323,7 @@ Partial Public Class Form1
 
     Private Sub WWMakeFlatPlot()
         currentContextMake = BufferedGraphicsManager.Current
-        If myBufferMake IsNot Nothing Then myBufferMake.Dispose()
-        If myTargetMake IsNot Nothing Then myTargetMake.Dispose()
-        myTargetMake = NetPlotMake.CreateGraphics
-        myBufferMake = currentContextPG.Allocate(myTargetMake, NetPlotMake.DisplayRectangle)
+        AllocateBuffer(currentContextPG, NetPlotMake, myBufferMake, myTargetMake)
         myBufferMake.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
         myBufferMake.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
         myBufferMake.Graphics.Clear(Color.FromArgb(255, 192, 192, 255))

@@ -25,10 +25,7 @@ Partial Public Class Form1
 
         With Me
             currentContextTest = BufferedGraphicsManager.Current
-            If myBufferTest IsNot Nothing Then myBufferTest.Dispose()
-            If myTargetTest IsNot Nothing Then myTargetTest.Dispose()
-            myTargetTest = Ptest.CreateGraphics
-            myBufferTest = currentContextPG.Allocate(myTargetTest, Ptest.DisplayRectangle)
+            AllocateBuffer(currentContextPG, Ptest, myBufferTest, myTargetTest)
             myBufferTest.Graphics.SmoothingMode = SmoothingMode.[AntiAlias]
             myBufferTest.Graphics.TextRenderingHint = TextRenderingHint.SystemDefault
             myBufferTest.Graphics.Clear(Color.FromArgb(255, 255, 255, 255))

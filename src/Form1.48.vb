@@ -17,11 +17,7 @@ Partial Public Class Form1
         Dim sumx As Single
         Dim sumy As Single
         currentContextNet = BufferedGraphicsManager.Current
-        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
-        myTargetNet = NetPlot.CreateGraphics()
-        myBufferNet = currentContextNet.Allocate(myTargetNet, _
-            NetPlot.DisplayRectangle)
+        AllocateBuffer(currentContextNet, NetPlot, myBufferNet, myTargetNet)
         '設定平滑
         myBufferNet.Graphics.SmoothingMode = _
        Drawing.Drawing2D.SmoothingMode.AntiAlias

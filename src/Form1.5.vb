@@ -424,10 +424,7 @@ Partial Public Class Form1
                         YNPlotFlatFigure = True
                         NetPlot.BackColor = Color.White
                         currentContextNet = BufferedGraphicsManager.Current
-                        If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                        If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
-                        myTargetNet = NetPlot.CreateGraphics
-                        myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
+                        AllocateBuffer(currentContextNet, NetPlot, myBufferNet, myTargetNet)
                         myBufferNet.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                         myBufferNet.Graphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.SystemDefault
 

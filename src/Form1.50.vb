@@ -385,10 +385,7 @@ Partial Public Class Form1
                 ' The net back buffer is reallocated to NetPlot's current size each time net mode
                 ' is entered. Net drawing needs this buffer to exist.
                 currentContextNet = BufferedGraphicsManager.Current
-                If myBufferNet IsNot Nothing Then myBufferNet.Dispose()
-                If myTargetNet IsNot Nothing Then myTargetNet.Dispose()
-                myTargetNet = NetPlot.CreateGraphics
-                myBufferNet = currentContextNet.Allocate(myTargetNet, NetPlot.DisplayRectangle)
+                AllocateBuffer(currentContextNet, NetPlot, myBufferNet, myTargetNet)
                 myBufferNet.Graphics.SmoothingMode = Drawing.Drawing2D.SmoothingMode.AntiAlias
                 myBufferNet.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.SystemDefault
                 myBufferNet.Graphics.Clear(Drawing.Color.FromArgb(255, 255, 255, 255))

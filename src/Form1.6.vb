@@ -5,6 +5,17 @@ Partial Public Class Form1
 
     Private myTarget As Graphics
 
+    ''' <summary>
+    ''' Disposes the old buffer and the Graphics it drew to, then allocates a new buffer over the
+    ''' control; its target Graphics is kept in target until the next call.
+    ''' </summary>
+    Private Sub AllocateBuffer(ByVal context As BufferedGraphicsContext, ByVal control As Control, ByRef buffer As BufferedGraphics, ByRef target As Graphics)
+        If buffer IsNot Nothing Then buffer.Dispose()
+        If target IsNot Nothing Then target.Dispose()
+        target = control.CreateGraphics()
+        buffer = context.Allocate(target, control.DisplayRectangle)
+    End Sub
+
     Private Sub AllPlot()
         ' The Static counter keeps its value between calls and goes up on every call, even when
         ' the method exits early.
@@ -25,10 +36,7 @@ Partial Public Class Form1
 
         '---新增以下三行程式碼---
         currentContext = BufferedGraphicsManager.Current
-        If myBuffer IsNot Nothing Then myBuffer.Dispose()
-        If myTarget IsNot Nothing Then myTarget.Dispose()
-        myTarget = CreateGraphics
-        myBuffer = currentContext.Allocate(myTarget, DisplayRectangle)
+        AllocateBuffer(currentContext, Me, myBuffer, myTarget)
 
         '--- Set some optional settings for quality rendering. ---
         myBuffer.Graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
