@@ -123,7 +123,7 @@ Partial Public Class Form1
     ''' Adds "+" unless the text already starts with "-", so the result can be appended straight
     ''' after a coordinate letter. Note that zero becomes "+0".
     ''' </summary>
-    Private Function SoFindNum2pString(ByVal s As Integer) As String
+    Private Function SoFindNum2pString(ByVal s As Single) As String
         SoFindNum2pString = SoFindNum2String(s)
         If Mid(SoFindNum2pString, 1, 1) <> "-" Then SoFindNum2pString = "+" & SoFindNum2pString
     End Function

@@ -46,7 +46,7 @@ Partial Module SuMakeStep
                 Raa2 = 0
                 Raa3 = 0
 
-                cell = Sqrt(RRR3(2, 1) * RRR3(2, 1) + RRR3(2, 2) * RRR3(2, 2))
+                cell = Sqrt(RRR3(1, 1) * RRR3(1, 1) + RRR3(1, 2) * RRR3(1, 2))
                 Rbb1 = (RRR3(1, 2) / cell) * (r3(2) + e)
                 Rbb2 = (RRR3(1, 1) / cell) * (r3(2) + e)
                 Rbb3 = 0

@@ -72,6 +72,18 @@ Public Class GroupsTests
     End Sub
 
     <Fact>
+    Public Sub ScrewAxisLinesKeepTheirFractionalOffsets()
+        Dim f = OpenMotif()
+        Try
+            PickGroup(f, "Cubic", 198)
+            Assert.Equal(12, StepToEnd(f))
+            Assert.Contains(f.LBGeneralPoition.Items.Cast(Of String)(), Function(s) s.EndsWith("x,-x+1/2,x-1/2"))
+        Finally
+            f.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AgainGivesTheSameCountEachPass()
         Dim f = OpenMotif()
         Try
@@ -201,10 +213,11 @@ Public Class GroupsTests
     End Sub
 
     <Fact>
-    Public Sub TriclinicAxisSettingSetsTheDrawnCAxis()
+    Public Sub TriclinicAxisSettingSetsTheDrawnBAndCAxes()
         Dim f = OpenMotif()
         Try
             TestForm.ChooseForm(f, "Triclinic", "1", "hkl")
+            Assert.Equal((SuDeclar.r3(2) + 0.8) / 1.1, Math.Sqrt(SuDeclar.Rbb1 ^ 2 + SuDeclar.Rbb2 ^ 2), 3)
             Dim c = Math.Sqrt(SuDeclar.Rcc1 ^ 2 + SuDeclar.Rcc2 ^ 2 + SuDeclar.Rcc3 ^ 2)
             Dim rc = Math.Sqrt(SuDeclar.Rc1 ^ 2 + SuDeclar.Rc2 ^ 2 + SuDeclar.Rc3 ^ 2)
             Assert.Equal((SuDeclar.r3(3) + 0.8) / 1.1, c, 3)
