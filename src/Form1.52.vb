@@ -37,8 +37,9 @@ Partial Public Class Form1
 		FileTemp = LineInput(1)			 'input 1
 		Iread = 1
 		dFileTemp = False
+		pTest已有題數 = 40
 		' A first line equal to this header marks version 2; otherwise the first line is consumed
-		' and the file is read as version 1, keeping the existing question count.
+		' and the file is read as version 1. Both hold questions 0 to 40.
 		If FileTemp = "2*********** =================================================" Then
 			FileTemp = LineInput(1) 'input 1
 			dFileTemp = True

@@ -94,6 +94,21 @@ Public Class MakeQuizTests
             Assert.Equal(solid, SuDeclar.pTestData(q, 0, 1, 2, 1), 5)
             Assert.Equal(net, SuDeclar.pTestData(q, 1, 2, 3, 2), 5)
             Assert.Equal(small, SuDeclar.pTestPPSmall(q, 1, 2, 0).Rratio, 5)
+
+            ' A version 1 sheet has no count line: questions 0 to 40, each with two sizes and six
+            ' one-net diagrams of 幾邊形 0 (two rows of four values).
+            Dim v1 As New List(Of String) From {"1Composition"}
+            For question = 0 To 40
+                v1.AddRange({"17", "5"})
+                For diagram = 0 To 5
+                    v1.AddRange({"0", "0"})
+                    v1.AddRange(Enumerable.Repeat("0", 8))
+                Next
+            Next
+            IO.File.WriteAllLines(path, v1)
+            AnswerFileDialog(g.SuOpenFile, path)
+            g.PtestFile載入.PerformClick()
+            Assert.Equal(17, CInt(SuDeclar.pTestS(40, 1)))
         Finally
             g.Close()
         End Try
