@@ -180,18 +180,24 @@ Partial Module SuDataTransfer
 
                 '直書
             Case "X"
-                If xYzX(i, 1, 1) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 1) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 1)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                For i = 1 To NoX
+                    If xYzX(i, 1, 1) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 1) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 1)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                Next
             Case "Y"
-                If xYzX(i, 1, 2) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 2) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 2)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                For i = 1 To NoX
+                    If xYzX(i, 1, 2) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 2) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 2)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                Next
             Case "Z"
-                If xYzX(i, 1, 3) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 3) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 3)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
-                If Abs(Abs(xYzX(i, 1, 3))) > r3(3) / 4 Then AttriX(i, 4) = 3 'separateLine
+                For i = 1 To NoX
+                    If xYzX(i, 1, 3) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 3) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 3)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                    If Abs(Abs(xYzX(i, 1, 3))) > r3(3) / 4 Then AttriX(i, 4) = 3 'separateLine
+                Next
             Case Else
 
         End Select
@@ -340,18 +346,24 @@ Partial Module SuDataTransfer
 
                 '直書
             Case "X"
-                If xYzX(i, 1, 1) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 1) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 1)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                For i = 1 To NoX
+                    If xYzX(i, 1, 1) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 1) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 1)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                Next
             Case "Y"
-                If xYzX(i, 1, 2) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 2) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 2)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                For i = 1 To NoX
+                    If xYzX(i, 1, 2) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 2) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 2)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                Next
             Case "Z"
-                If xYzX(i, 1, 3) < 0 Then AttriX(i, 3) = 12 '負色
-                If xYzX(i, 1, 3) > 0 Then AttriX(i, 3) = 9 '正色
-                If Abs(xYzX(i, 1, 3)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
-                If Abs(Abs(xYzX(i, 1, 3))) > r3(3) / 4 Then AttriX(i, 4) = 3
+                For i = 1 To NoX
+                    If xYzX(i, 1, 3) < 0 Then AttriX(i, 3) = 12 '負色
+                    If xYzX(i, 1, 3) > 0 Then AttriX(i, 3) = 9 '正色
+                    If Abs(xYzX(i, 1, 3)) < 0.001 Then AttriX(i, 3) = 2 '=0の時の線 separateLine
+                    If Abs(Abs(xYzX(i, 1, 3))) > r3(3) / 4 Then AttriX(i, 4) = 3
+                Next
             Case Else
 
         End Select

@@ -412,7 +412,7 @@ Partial Module SuDataTransfer
         Next  'For M = (SuDeclar.No1 / 2 + 1) To SuDeclar.No1
     End Sub
     '===========================================================================================================================================================
-    Public Sub Uadd1To2RxyzModified(ByVal Rxfold As Integer)
+    Public Sub Uadd1To2RxyzModified(ByVal Rxfold As String)
         Dim M, MM As Integer
 
         Dim RG2, R2 As Integer
