@@ -44,7 +44,6 @@ Partial Public Class Form1
 			FileTemp = LineInput(1) 'input 1
 			dFileTemp = True
 			Iread = 2
-			pTest已有題數 = 40
 		End If
 		' Version 3 skips one more line, then reads the question count from the next line.
 		If FileTemp = "3*********** =================================================" Then
